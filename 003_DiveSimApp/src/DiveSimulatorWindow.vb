@@ -381,7 +381,7 @@ Public Class DiveSimulatorWindow
         Try
             ' While a device event is pending (Event_Status not 0), the press is only recorded as
             ' 2. cmdDown and cmdLevel record 3 and 4.
-            If com.Event_Status = 0 Then
+            If DeviceCommunication.Event_Status = 0 Then
                 If UDI_Vars.Mode = 0 Then
                     ' In PC mode the rate is frozen while paused; the device-mode block below does
                     ' not check pause.
@@ -421,7 +421,7 @@ Public Class DiveSimulatorWindow
                     ClosePort()
                 End If
             Else
-                com.Event_Status = 2
+                DeviceCommunication.Event_Status = 2
             End If
 
         Catch ex As Exception
@@ -779,7 +779,7 @@ Public Class DiveSimulatorWindow
     End Sub
 
     Sub cmdDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDown.Click
-        If com.Event_Status = 0 Then
+        If DeviceCommunication.Event_Status = 0 Then
             If UDI_Vars.Mode = 0 Then
                 If pause = True Then Exit Sub
                 ' The first PC descent starts the clock and opens a new log entry. It also freezes
@@ -828,13 +828,13 @@ Public Class DiveSimulatorWindow
                 ClosePort()
             End If
         Else
-            com.Event_Status = 3
+            DeviceCommunication.Event_Status = 3
         End If
         itsUdiControl.SetDiveSpeed(UDI_Vars.Global_Ascent, UDI_Vars.Mode)
     End Sub
 
     Sub cmdLevel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLevel.Click
-        If com.Event_Status = 0 Then
+        If DeviceCommunication.Event_Status = 0 Then
 
             If UDI_Vars.Mode = 0 Then
                 dFactor = 0
@@ -854,7 +854,7 @@ Public Class DiveSimulatorWindow
                 ClosePort()
             End If
         Else
-            com.Event_Status = 4
+            DeviceCommunication.Event_Status = 4
         End If
         itsUdiControl.SetDiveSpeed(UDI_Vars.Global_Ascent, UDI_Vars.Mode)
     End Sub
@@ -1032,7 +1032,7 @@ Public Class DiveSimulatorWindow
             tmrTime.Interval = 15000
         End If
 
-        com.Event_Status = 0
+        DeviceCommunication.Event_Status = 0
         UDI_Vars.Mode = 1  ' UDI Simulator
         UDI_Vars.a = Read_Dive_Settings(Me)
 

@@ -141,18 +141,62 @@ Module Module1
     ''' Both declarations bind the same export. With FT_LIST_BY_NUMBER_ONLY, the first argument must
     ''' be ByRef to receive the count. With FT_LIST_BY_INDEX, it is the index passed by value.
     ''' </summary>
-    Declare Function FT_ListDevices Lib "FTD2XX.DLL" Alias "FT_ListDevices" (ByVal arg1 As Integer, ByRef arg2 As String, ByVal dwFlags As Integer) As Integer
-    Declare Function FT_GetNumDevices Lib "FTD2XX.DLL" Alias "FT_ListDevices" (ByRef arg1 As Integer, ByRef arg2 As String, ByVal dwFlags As Integer) As Integer
+    Declare Function FT_ListDevices_Bytes Lib "FTD2XX.DLL" Alias "FT_ListDevices" (ByVal arg1 As Integer, ByVal arg2() As Byte, ByVal dwFlags As Integer) As Integer
+    Declare Function FT_GetNumDevices_Bytes Lib "FTD2XX.DLL" Alias "FT_ListDevices" (ByRef arg1 As Integer, ByVal arg2() As Byte, ByVal dwFlags As Integer) As Integer
 
     ''' <summary>
     ''' Handles are stored as 32-bit Integer, which matches the native handle size only in a 32-bit
     ''' process.
     ''' </summary>
     Declare Function FT_Open Lib "FTD2XX.DLL" (ByVal intDeviceNumber As Short, ByRef lngHandle As Integer) As Integer
-    Declare Function FT_OpenEx Lib "FTD2XX.DLL" (ByRef arg1 As String, ByVal arg2 As Integer, ByRef lngHandle As Integer) As Integer
+    Declare Function FT_OpenEx_Bytes Lib "FTD2XX.DLL" Alias "FT_OpenEx" (ByVal arg1() As Byte, ByVal arg2 As Integer, ByRef lngHandle As Integer) As Integer
     Declare Function FT_Close Lib "FTD2XX.DLL" (ByVal lngHandle As Integer) As Integer
-    Declare Function FT_Read Lib "FTD2XX.DLL" (ByVal lngHandle As Integer, ByRef lpszBuffer As String, ByVal lngBufferSize As Integer, ByRef lngBytesReturned As Integer) As Integer
-    Declare Function FT_Write Lib "FTD2XX.DLL" (ByVal lngHandle As Integer, ByRef lpszBuffer As String, ByVal lngBufferSize As Integer, ByRef lngBytesWritten As Integer) As Integer
+
+    ''' <summary>
+    ''' Mono cannot marshal a String that a Declare hands to the driver, so these five pass the same
+    ''' bytes through a Byte() buffer: the string's ANSI characters and a closing zero in, and what
+    ''' the driver wrote into the buffer back in the string.
+    ''' </summary>
+    Function FT_ListDevices(ByVal arg1 As Integer, ByRef arg2 As String, ByVal dwFlags As Integer) As Integer
+        Dim buffer() As Byte = AnsiBuffer(arg2)
+        FT_ListDevices = FT_ListDevices_Bytes(arg1, buffer, dwFlags)
+        arg2 = AnsiBufferText(buffer, arg2)
+    End Function
+    Function FT_GetNumDevices(ByRef arg1 As Integer, ByRef arg2 As String, ByVal dwFlags As Integer) As Integer
+        Dim buffer() As Byte = AnsiBuffer(arg2)
+        FT_GetNumDevices = FT_GetNumDevices_Bytes(arg1, buffer, dwFlags)
+        arg2 = AnsiBufferText(buffer, arg2)
+    End Function
+    Function FT_OpenEx(ByRef arg1 As String, ByVal arg2 As Integer, ByRef lngHandle As Integer) As Integer
+        Dim buffer() As Byte = AnsiBuffer(arg1)
+        FT_OpenEx = FT_OpenEx_Bytes(buffer, arg2, lngHandle)
+        arg1 = AnsiBufferText(buffer, arg1)
+    End Function
+    Function FT_Read(ByVal lngHandle As Integer, ByRef lpszBuffer As String, ByVal lngBufferSize As Integer, ByRef lngBytesReturned As Integer) As Integer
+        Dim buffer() As Byte = AnsiBuffer(lpszBuffer)
+        FT_Read = FT_Read_Bytes(lngHandle, buffer, lngBufferSize, lngBytesReturned)
+        lpszBuffer = AnsiBufferText(buffer, lpszBuffer)
+    End Function
+    Function FT_Write(ByVal lngHandle As Integer, ByRef lpszBuffer As String, ByVal lngBufferSize As Integer, ByRef lngBytesWritten As Integer) As Integer
+        Dim buffer() As Byte = AnsiBuffer(lpszBuffer)
+        FT_Write = FT_Write_Bytes(lngHandle, buffer, lngBufferSize, lngBytesWritten)
+        lpszBuffer = AnsiBufferText(buffer, lpszBuffer)
+    End Function
+
+    ''' <summary>
+    ''' One byte per character, as the ANSI marshalling of a Windows driver call gives; Nothing
+    ''' stays a null pointer.
+    ''' </summary>
+    Private ReadOnly AnsiCharacters As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
+    Private Function AnsiBuffer(ByVal text As String) As Byte()
+        If text Is Nothing Then Return Nothing
+        Return AnsiCharacters.GetBytes(text & ChrW(0))
+    End Function
+    Private Function AnsiBufferText(ByVal buffer() As Byte, ByVal text As String) As String
+        If buffer Is Nothing Then Return text
+        Return AnsiCharacters.GetString(buffer, 0, buffer.Length - 1)
+    End Function
+
     Declare Function FT_WriteByte Lib "FTD2XX.DLL" Alias "FT_Write" (ByVal lngHandle As Integer, ByRef lpszBuffer As Object, ByVal lngBufferSize As Integer, ByRef lngBytesWritten As Integer) As Integer
 #End Region
 #Region "DLL CONFIGURATION FUNCTIONS:(UART MODE)"
@@ -573,6 +617,17 @@ Module Module1
             SerialNumber = SerialNumber.Substring(0, 20)
         End If
         ClosePort()
+        Return SerialNumber
+    End Function
+
+    ''' <summary>
+    ''' The serial under which firmware files are matched: Read_SN's rule for a serial that begins
+    ''' with "N", an "O" in front and cut to 20 characters.
+    ''' </summary>
+    Function Update_Russian_SN(ByVal SerialNumber As String) As String
+        If SerialNumber.StartsWith("N") Then
+            SerialNumber = Left("O" + SerialNumber, 20)
+        End If
         Return SerialNumber
     End Function
 

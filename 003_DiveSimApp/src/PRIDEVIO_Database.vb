@@ -292,6 +292,27 @@ def_prob:
 		
 	End Sub
 	
+	''' <summary>
+	''' Writes a simulator dive as one record in Save_Dive's layout, which Load_From_Stream_PC
+	''' reads back. The profile is stored as positive depths, as the replay plots Log_Depth.
+	''' </summary>
+	Public Sub Save_Dive_From_LogHeaderFile(ByVal header As DiveSimFilesSystem.LogHeaderFile)
+		Dim values As New ArrayList(New Object() {header.Hour, header.Minute, header.Dmax_pre, header.SIT, header.f0_in, header.OUT_in, header.CNS_in, header.Fo2, header.Alpha, header.Eta, header.Conserv_level})
+		values.AddRange(header.Pn_Start)
+		values.AddRange(New Object() {header.Dive_timer, header.Depth_sampling, header.Dmax, header.Time2Fly, header.CNS_out, header.OUT_out, header.f0_out, header.f0_X})
+		values.AddRange(header.Pn_End)
+		For Each depth As Double In header.Depths
+			values.Add(-depth)
+		Next
+		Dim dd(values.Count - 1) As String
+		Dim i As Short
+		For i = 0 To values.Count - 1
+			' Str writes a decimal point whatever the culture, as Val reads it.
+			dd(i) = Trim(Str(values(i)))
+		Next i
+		Ins_From_LogHeaderFile(header.SN, Set2Digits(header.Date) & Set2Digits(header.Month) & Set2Digits(header.Year) & Set2Digits(header.Hour) & Set2Digits(header.Minute), header.Dive_Counter, dd)
+	End Sub
+	
 	Public Sub Load_From_Stream_PC(ByRef file_stream As String)
 		
 		Dim i As Short
@@ -303,9 +324,9 @@ def_prob:
 			
 			
 			Log_Dive_number = Val(ss(2))
-			Log_Year = Val(Mid(DepthSample, 5, 2))
-			Log_Month = Val(Mid(DepthSample, 3, 3))
-			Log_Date = Val(Mid(DepthSample, 1, 2))
+			Log_Year = Val(Mid(d, 5, 2))
+			Log_Month = Val(Mid(d, 3, 3))
+			Log_Date = Val(Mid(d, 1, 2))
 			log_hour = Val(ss(3))
 			Log_Minute = Val(ss(4))
 			Log_Dmax_pre = Val(ss(5))
@@ -358,9 +379,9 @@ def_prob:
 			
 			' Field k of the saved dd array sits at ss(k + 3), after serial, date and dive number.
 			Log_Dive_number = Val(ss(2))
-			Log_Year = Val(Mid(DepthSample, 5, 2))
-			Log_Month = Val(Mid(DepthSample, 3, 3))
-			Log_Date = Val(Mid(DepthSample, 1, 2))
+			Log_Year = Val(Mid(d, 5, 2))
+			Log_Month = Val(Mid(d, 3, 3))
+			Log_Date = Val(Mid(d, 1, 2))
 			log_hour = Val(ss(3))
 			Log_Minute = Val(ss(4))
 			Log_Dmax_pre = Val(ss(5))

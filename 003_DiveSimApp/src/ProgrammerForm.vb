@@ -34,7 +34,7 @@ Partial Public Class ProgrammerForm
         '
         ' Read and display the software version of the new firmware
         '
-        SoftVer = UdiFile_SoftwareVersion(m_udiFileName)
+        SoftVer = Program.UdiFile_SoftwareVersion(m_udiFileName)
         SoftVer = SoftVer.TrimEnd
         TextBoxNewSoftwareVersion.Text = SoftVer
         ' The tooltip displays the file path of the new firmware
@@ -79,7 +79,7 @@ Partial Public Class ProgrammerForm
             '
             ' Start the Software Updater Program 
             ' 
-            NewSoftwareVersion = StartProgram(m_udiFileName, Me)
+            NewSoftwareVersion = Program.StartProgram(m_udiFileName, Me)
             msg = "Software version " & NewSoftwareVersion & " was successfully installed" & _
             vbCrLf & "You may disconnect the UDI and start using it with the new software"
 

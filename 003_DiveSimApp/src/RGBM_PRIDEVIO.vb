@@ -4,6 +4,8 @@ Imports System.Math
 Module RGBM_PRIDEVIO
 
   Public isLoadFromFile As Boolean
+  ' M-values at the current depth, filled by EXE_Next_Sample.
+  Private M(NUTC) As Double
 
   Sub Altitude_init(theDiveSimulatorWindow As DiveSimulatorWindow)
 
@@ -1049,6 +1051,37 @@ Module RGBM_PRIDEVIO
     If myBoolean Then
       Arrows_state = 3
     End If
+
+  End Function
+
+  ''' <summary>
+  ''' Reads the dive settings from the UDI and shows them on the simulator window. False when the
+  ''' UDI did not answer (an fO2 of 0), and then nothing is shown.
+  ''' </summary>
+  Function Read_Dive_Settings(theDiveSimulatorWindow As DiveSimulatorWindow) As Boolean
+
+    Dim Buffer As Byte()
+
+    OpenPort()
+
+    Dim tmpChar As Short = &HFF
+    SendChar_FT(tmpChar)
+    myFT_Write_Byte(Read_Dive_Settings_cmd)
+    ' fO2 %, altitude index, conservatism level and the dive control register, a byte each.
+    Buffer = myFT_Read_Bytes(4)
+
+    ClosePort()
+
+    If Buffer(0) = 0 Then Return False
+
+    UDI_fO2 = Buffer(0)
+    UDI_Alpha = Buffer(1)
+    UDI_Conserv_Level = Buffer(2)
+    UDI_Dive_Control_Reg = Buffer(3)
+
+    Call Load_Diving_Config(theDiveSimulatorWindow)
+
+    Return True
 
   End Function
 

@@ -156,7 +156,7 @@ Module UDI_Vars
     Public Fatal_Error_cnt As Integer
     Public PPO2_Violation_cnt As Integer
     Public Max_Ascent_rate As Double
-    Public ScratchX As Double
+    Public X As Double
     Public norm As Double
     Public Tend As Double
     Public Var As Double
@@ -165,8 +165,8 @@ Module UDI_Vars
     Public Oarg As Double
     Public Carg As Double
     Public Airplan_alpha As Double
-    Public SteadyStatePressure As Double
-    Public Denominator As Double
+    Public Pss As Double
+    Public Den As Double
     Public num As Double
     Public f_depth As Double
     Public ph As Double
@@ -177,13 +177,13 @@ Module UDI_Vars
     Public M0_pridevio As Object
     Public dM_pridevio As Object
     Public Thalf_n_pridevio As Object
-    Public DepthCount As Short
+    Public Nd As Short
     Public Minutes_cnt As Short
     Public Secound_cnt As Short
     Public Time_scal As Short
     Public Ascent_index As Short
-    Public OxygenToxicityUnits As Double
-    Public CnsPercent As Double
+    Public Otu As Double
+    Public Cns As Double
     Public Otu_Cns_smpling As Short
     Public Ascent_violation As Short
     Public O2_max_Po2 As Double
@@ -199,15 +199,15 @@ Module UDI_Vars
     Public Fatal_Error_flag As Integer
     Public O2_Max_depth As Double
     Public O2_Min_depth As Double
-    Public OxygenFraction As Double
-    Public NitrogenFraction As Double
-    Public SaturationPressure As Double
-    Public SurfacePressure As Double
+    Public fo2 As Double
+    Public fN2 As Double
+    Public Ps As Double
+    Public Pa0 As Double
 
     Public AscentAccumulator As Double
     Public Ascent_max As Double
     Public Ascent As Double
-    Public DepthSample As Double
+    Public d As Double
     Public d_prev As Double
 
     Public Dive_Timer As Double
@@ -246,8 +246,8 @@ Module UDI_Vars
     Public Recommended_Stop_state_del As Object
     Public Deco_stop_flag As Object
     Public Deco_stop_flag_del As Object
-    Public AmbientPressure As Object
-    Public SampleValue As Object
+    Public Pa As Object
+    Public a As Object
     Public Dive_Time_save As Object
     Public Time2fly_Text As Object
     Public Time2fly_tissue As Object
@@ -274,14 +274,14 @@ Module UDI_Vars
     Public FNy2 As Double
     Public FOx2 As Double
     Public POx2 As Double
-    Public TissuePressures() As Double = New Double(9) {}
-    Public InitialTissueLoads() As Double = New Double(9) {}
-    Public TissueLoadDelta() As Double = New Double(9) {}
-    Public ModifiedInitialLoads() As Double = New Double(9) {}
-    Public ModifiedLoadDelta() As Double = New Double(9) {}
+    Public Pn() As Double = New Double(9) {}
+    Public M0() As Double = New Double(9) {}
+    Public dM() As Double = New Double(9) {}
+    Public MM0() As Double = New Double(9) {}
+    Public dMM() As Double = New Double(9) {}
     Public Lamda() As Double = New Double(9) {}
     Public Thalf_n() As Double = New Double(9) {}
-    Public IntegerPressures() As Short = New Short(9) {}
+    Public P_int() As Short = New Short(9) {}
     Public UDI_Pn() As Short = New Short(9) {}
     Public UDI_MM0() As Short = New Short(9) {}
     Public UDI_dMM() As Short = New Short(9) {}
@@ -328,6 +328,17 @@ Module UDI_Vars
     Public Const SALT_WATER As Integer = 8
     Public Const PC_CONNECTION_EN As Integer = 16
     Public Const Gauge_MODE As Integer = 64  '(0x0040)
+
+    ''' <summary>
+    ''' The same bits as they are tested on the dive control register and on a log's Eta byte.
+    ''' </summary>
+    Public Enum UDI_Control_Reg
+        Deep_stop_On = UDI_Vars.DEEP_STOP_EN_MASK
+        Fatal_Error = UDI_Vars.FATAL_ERROR
+        External_switch = UDI_Vars.SALT_WATER
+        PPO2_Error = UDI_Vars.PPO2_ERROR
+        Gauge_Mode = UDI_Vars.Gauge_MODE
+    End Enum
 
     ''' <summary>
     ''' The low-battery flags use the top two bits of a 16-bit word, well clear of the low-order

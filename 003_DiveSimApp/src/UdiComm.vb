@@ -218,7 +218,7 @@ Public Class UdiComm
     Public Function FirmwareUpdate(firmwareFileInfo As System.IO.FileInfo, ByRef progressBar As ProgressBar) As String
 
         Try
-            FirmwareUpdate = StartProgram(firmwareFileInfo, progressBar)
+            FirmwareUpdate = Program2.StartProgram(firmwareFileInfo, progressBar)
         Catch ex As Exception
             UDI_Vars.isUDIConnected = False
             ClosePort()

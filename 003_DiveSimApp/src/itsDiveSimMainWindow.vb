@@ -38,7 +38,7 @@ Public Class itsDiveSimMainWindow
         InitialPort()
 
         UDI_Vars.isUDIConnected = False
-        com.theTimerResetConnection = Me.timerResetConnection
+        DeviceCommunication.theTimerResetConnection = Me.timerResetConnection
 
         itsDatabaseWindow.SetItsDiveDisplayer(Me)
 
@@ -361,7 +361,7 @@ Public Class itsDiveSimMainWindow
             If UDI_Vars.isUDIConnected = True Then
                 ' A known unit is only re-verified; a fresh connection also reads the serial and
                 ' pushes it to the label and windows.
-                UDI_Vars.isUDIConnected = com.IsTheDevice()
+                UDI_Vars.isUDIConnected = DeviceCommunication.IsTheDevice()
             Else
                 UDI_Vars.isUDIConnected = TryToConnectToUDI()
             End If
@@ -396,7 +396,7 @@ Public Class itsDiveSimMainWindow
 
         Call SeeIfUsbComInitialized()
 
-        CheckForUDI = com.IsTheDevice()
+        CheckForUDI = DeviceCommunication.IsTheDevice()
 
         If CheckForUDI Then
             Dim lastSN As String

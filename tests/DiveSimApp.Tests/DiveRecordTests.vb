@@ -1,0 +1,64 @@
+Imports System.IO
+Imports DiveSimFilesSystem
+
+Public Class DiveRecordTests
+
+    <Fact>
+    Public Sub APCDiveIsSavedAsOneRecordThatReadsBackWithItsProfile()
+        Dim folder As String = TestFolder.Enter()
+        PRIDEVIO_Database.dbPath = Path.Combine(folder, "Reef")
+        Dim header As New LogHeaderFile With {.SN = "pcsim", .Dive_Counter = 2, .Year = 26, .Month = 12, .Date = 5,
+            .Hour = 9, .Minute = 7, .Fo2 = 32, .Eta = 9, .Conserv_level = 2, .Dive_timer = 3, .Depth_sampling = 60, .Dmax = 24.5}
+        header.Pn_Start(0) = 2022
+        header.Pn_End(8) = 3001
+        For Each depth As Double In New Double() {-1.8, -12.5, -24.5, -6, -0.5}
+            header.AddPoint(depth)
+        Next
+
+        PRIDEVIO_Database.Save_Dive_From_LogHeaderFile(header)
+
+        Dim record As String = File.ReadAllText(Path.Combine(folder, "Reef", "pcsim_0512260907_2_.pridevio"))
+        PRIDEVIO_Database.Load_From_Stream_PC(record)
+        Assert.Equal(2, UDI_Vars.Log_Dive_number)
+        Assert.Equal(32, UDI_Vars.Log_Fo2)
+        Assert.Equal(9, UDI_Vars.Log_Eta)
+        Assert.Equal(2022, UDI_Vars.Log_Start_Pn(0))
+        Assert.Equal(3001, UDI_Vars.Log_End_Pn(8))
+        Assert.Equal(24.5, UDI_Vars.Log_Dmax)
+        ' The replay reads one point a minute after the first, as positive depths, then the surface.
+        Assert.Equal(New Double() {12.5, 24.5, 6, 0, 0}, UDI_Vars.Log_Depth.Take(5).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub TheDiveFoldersListGroupsAndDivesAndLoadARecord()
+        Dim folder As String = TestFolder.Enter()
+        For Each name As String In New String() {"Wreck\pcsim_0512260907_1_", "Wreck\pcsim_0512261130_2_", "Reef\pcsim_0112250800_1_"}
+            Dim file As String = Path.Combine(FilesManager.GetPCSimulationsDirectory(), name.Replace("\", Path.DirectorySeparatorChar) & ".pridevio")
+            Directory.CreateDirectory(Path.GetDirectoryName(file))
+            IO.File.WriteAllText(file, name)
+        Next
+
+        Assert.Equal(Path.Combine(folder, "PCSimulations"), FilesManager.GetPCSimulationsDirectory())
+        Assert.Equal(New String() {"Reef", "Wreck"}, FilesManager.GetPCSimulationsList())
+        Assert.Equal(New String() {"pcsim_0512260907_1_", "pcsim_0512261130_2_"}, FilesManager.GetPCSimulationFilesList("Wreck"))
+        Assert.Equal("Wreck\pcsim_0512261130_2_", FilesManager.LoadPCSimulation("Wreck", "pcsim_0512261130_2_"))
+        Assert.Empty(FilesManager.GetUDILogsList())
+
+        Assert.Equal("05/12/26 - 11:30 - 2", LogHeaderFile.NameToDateTimeIndex("pcsim_0512261130_2_"))
+        Assert.Equal("01/12/25 - 08:00 - 13", LogHeaderFile.NameToDateTimeIndex("2A_01_0112250800_13_"))
+        Assert.Equal("notes", LogHeaderFile.NameToDateTimeIndex("notes"))
+    End Sub
+
+    <Fact>
+    Public Sub TimesShowAsHoursAndMinutesAndOnlyLatinTextPasses()
+        Assert.Equal("01:34", Validator.GetTimeStaring(94))
+        Assert.Equal("00:00", Validator.GetTimeStaring(0))
+        Assert.Equal("25:05", Validator.GetTimeStaring(1505))
+
+        Assert.True(Validator.IsLatinName("Dive safe, 1st!"))
+        Assert.True(Validator.IsLatinName(""))
+        Assert.False(Validator.IsLatinName("Ωmega"))
+        Assert.False(Validator.IsLatinName("Zoë"))
+    End Sub
+
+End Class
