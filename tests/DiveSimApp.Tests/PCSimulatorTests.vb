@@ -1,0 +1,78 @@
+Imports System.IO
+
+Public Class PCSimulatorTests
+
+    Private Shared Sub Tick(ByVal sim As DiveSimulatorWindow, ByVal seconds As Integer)
+        For i As Integer = 1 To seconds
+            TestFolder.Raise(sim, "tmrTime_Tick")
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ADiveRunsOnTheTimerStopsForTheSafetyStopAndTheSurfaceIntervalStartsTheNextDive()
+        Dim folder As String = TestFolder.Enter()
+        Dim main As New itsDiveSimMainWindow
+        main.Show()
+        Dim sim As DiveSimulatorWindow = main.itsDiveSimulatorWindow
+
+        For i As Integer = 1 To 10
+            sim.cmdDown_Click(Nothing, Nothing)
+        Next
+        Tick(sim, 150)
+        Assert.InRange(UDI_Vars.d, 24.5, 25.5)
+        Assert.True(sim.isDivingInProcess)
+        Assert.Equal(1, UDI_Vars.Dive_state)
+        Assert.Equal("25.0", UDI_Vars.Global_Depth)
+        Assert.True(sim.itsDiveDepthGraph.PointsCount() >= 3)
+
+        sim.cmdLevel_Click(Nothing, Nothing)
+        Tick(sim, 300)
+        For i As Integer = 1 To 10
+            sim.cmdUp_Click(Nothing, Nothing)
+        Next
+        Dim ticks As Integer = 0
+        Do While UDI_Vars.Safty_Stop_state = 0 And ticks < 200
+            Tick(sim, 1)
+            ticks += 1
+        Loop
+        ' The safety stop pauses the dive and explains itself.
+        Assert.Equal(1, UDI_Vars.Safty_Stop_state)
+        Dim depthAtStop As Double = UDI_Vars.d
+        Tick(sim, 20)
+        Assert.Equal(depthAtStop, UDI_Vars.d)
+        Dim explain As StopExplainForm = Application.OpenForms.OfType(Of StopExplainForm)().Single()
+        Assert.True(explain.Visible)
+        Assert.Equal("Safety stop starts!!!", explain.lblMessage.Text)
+
+        TestFolder.Raise(sim, "cmdStopPlay_Click")
+        Assert.False(explain.Visible)
+        Tick(sim, 250)
+        ' Back at the surface the dive ends and the surface interval is asked for.
+        Dim sitDialog As SITDialog = Application.OpenForms.OfType(Of SITDialog)().Single()
+        Assert.True(sitDialog.Visible)
+        Assert.Equal(1, UDI_Vars.Dive_counter)
+
+        sitDialog.hoursPicker.Value = 1
+        TestFolder.Raise(sitDialog, "btnYes_Click")
+        Assert.Equal(1, sim.itsDivesList.Count)
+        Assert.Equal("01:00", sim.itsUdiControl.itsUdiControl_NotDive.SIT.Text)
+
+        For i As Integer = 1 To 10
+            sim.cmdDown_Click(Nothing, Nothing)
+        Next
+        Tick(sim, 60)
+        Assert.Equal(2, sim.itsDivesList.Count)
+        Assert.Equal(1, UDI_Vars.Dive_state)
+
+        ' Each dive is saved as a record of its own that replays the profile that was dived.
+        PRIDEVIO_Database.dbPath = Path.Combine(folder, "Two dives")
+        Dim first As DiveSimFilesSystem.LogHeaderFile = sim.itsDivesList(0)
+        PRIDEVIO_Database.Save_Dive_From_LogHeaderFile(first)
+        Assert.Equal(1, Directory.GetFiles(PRIDEVIO_Database.dbPath).Length)
+        PRIDEVIO_Database.Load_From_Stream_PC(File.ReadAllText(Directory.GetFiles(PRIDEVIO_Database.dbPath)(0)))
+        Assert.Equal(UDI_Vars.Log_Dive_Time, first.Dive_timer)
+        Assert.InRange(UDI_Vars.Log_Depth(2), 24.5, 25.5)
+        main.Close()
+    End Sub
+
+End Class
