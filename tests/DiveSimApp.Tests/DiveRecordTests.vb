@@ -5,7 +5,7 @@ Public Class DiveRecordTests
 
     <Fact>
     Public Sub APCDiveIsSavedAsOneRecordThatReadsBackWithItsProfile()
-        Dim folder As String = TestFolder.Enter()
+        Dim folder As String = Harness.EnterNewFolder()
         PRIDEVIO_Database.dbPath = Path.Combine(folder, "Reef")
         Dim header As New LogHeaderFile With {.SN = "pcsim", .Dive_Counter = 2, .Year = 26, .Month = 12, .Date = 5,
             .Hour = 9, .Minute = 7, .Fo2 = 32, .Eta = 9, .Conserv_level = 2, .Dive_timer = 3, .Depth_sampling = 60, .Dmax = 24.5}
@@ -31,7 +31,7 @@ Public Class DiveRecordTests
 
     <Fact>
     Public Sub TheDiveFoldersListGroupsAndDivesAndLoadARecord()
-        Dim folder As String = TestFolder.Enter()
+        Dim folder As String = Harness.EnterNewFolder()
         For Each name As String In New String() {"Wreck\pcsim_0512260907_1_", "Wreck\pcsim_0512261130_2_", "Reef\pcsim_0112250800_1_"}
             Dim file As String = Path.Combine(FilesManager.GetPCSimulationsDirectory(), name.Replace("\", Path.DirectorySeparatorChar) & ".pridevio")
             Directory.CreateDirectory(Path.GetDirectoryName(file))

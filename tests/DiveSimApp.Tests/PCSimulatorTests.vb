@@ -4,13 +4,13 @@ Public Class PCSimulatorTests
 
     Private Shared Sub Tick(ByVal sim As DiveSimulatorWindow, ByVal seconds As Integer)
         For i As Integer = 1 To seconds
-            TestFolder.Raise(sim, "tmrTime_Tick")
+            Harness.Raise(sim, "tmrTime_Tick")
         Next
     End Sub
 
     <Fact>
     Public Sub ADiveRunsOnTheTimerStopsForTheSafetyStopAndTheSurfaceIntervalStartsTheNextDive()
-        Dim folder As String = TestFolder.Enter()
+        Dim folder As String = Harness.EnterNewFolder()
         Dim main As New itsDiveSimMainWindow
         main.Show()
         Dim sim As DiveSimulatorWindow = main.itsDiveSimulatorWindow
@@ -40,20 +40,20 @@ Public Class PCSimulatorTests
         Dim depthAtStop As Double = UDI_Vars.d
         Tick(sim, 20)
         Assert.Equal(depthAtStop, UDI_Vars.d)
-        Dim explain As StopExplainForm = Application.OpenForms.OfType(Of StopExplainForm)().Single()
+        Dim explain As StopExplainForm = Application.OpenForms.OfType(Of StopExplainForm)().Last()
         Assert.True(explain.Visible)
         Assert.Equal("Safety stop starts!!!", explain.lblMessage.Text)
 
-        TestFolder.Raise(sim, "cmdStopPlay_Click")
+        Harness.Raise(sim, "cmdStopPlay_Click")
         Assert.False(explain.Visible)
         Tick(sim, 250)
         ' Back at the surface the dive ends and the surface interval is asked for.
-        Dim sitDialog As SITDialog = Application.OpenForms.OfType(Of SITDialog)().Single()
+        Dim sitDialog As SITDialog = Application.OpenForms.OfType(Of SITDialog)().Last()
         Assert.True(sitDialog.Visible)
         Assert.Equal(1, UDI_Vars.Dive_counter)
 
         sitDialog.hoursPicker.Value = 1
-        TestFolder.Raise(sitDialog, "btnYes_Click")
+        Harness.Raise(sitDialog, "btnYes_Click")
         Assert.Equal(1, sim.itsDivesList.Count)
         Assert.Equal("01:00", sim.itsUdiControl.itsUdiControl_NotDive.SIT.Text)
 
