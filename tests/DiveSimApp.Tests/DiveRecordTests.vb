@@ -50,6 +50,36 @@ Public Class DiveRecordTests
     End Sub
 
     <Fact>
+    Public Sub ASavedPCDiveReplaysInTheSimulatorAndTheCursorShowsEachPoint()
+        Harness.EnterNewFolder()
+        Harness.UnplugUDI()
+        PRIDEVIO_Database.dbPath = Path.Combine(FilesManager.GetPCSimulationsDirectory(), "Reef")
+        Dim header As New LogHeaderFile With {.SN = "pcsim", .Dive_Counter = 1, .Year = 26, .Month = 1, .Date = 2,
+            .Hour = 10, .Minute = 0, .Fo2 = 21, .Dive_timer = 5, .Depth_sampling = 60, .Dmax = 20}
+        For Each depth As Double In New Double() {-2, -10, -20, -15, -5, -1}
+            header.AddPoint(depth)
+        Next
+        PRIDEVIO_Database.Save_Dive_From_LogHeaderFile(header)
+
+        Using main As New itsDiveSimMainWindow
+            main.Show()
+            main.OnPCSimulationDiveDisplay("Reef", FilesManager.GetPCSimulationFilesList("Reef")(0))
+            Dim sim As DiveSimulatorWindow = main.itsDiveSimulatorWindow
+            Assert.Equal(7, sim.itsDiveDepthGraph.PointsCount())
+            Assert.True(sim.trackCursor.Visible)
+            Assert.Equal(6, sim.trackCursor.Maximum)
+            Assert.Equal("10.0", UDI_Vars.Global_Depth)
+            sim.trackCursor.Value = 1
+            Assert.Equal("20.0", UDI_Vars.Global_Depth)
+            Assert.Equal(1, UDI_Vars.Global_Dive_Time)
+            Assert.Equal(1, UDI_Vars.Dive_state)
+            sim.trackCursor.Value = 6
+            Assert.Equal("0.0", UDI_Vars.Global_Depth)
+            Assert.Equal(0, UDI_Vars.Dive_state)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TimesShowAsHoursAndMinutesAndOnlyLatinTextPasses()
         Assert.Equal("01:34", Validator.GetTimeStaring(94))
         Assert.Equal("00:00", Validator.GetTimeStaring(0))
