@@ -67,7 +67,7 @@ Public Class AboutDlg
 #End Region
 
     Private Sub AboutDlg_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        lblProduct.Text = "DiveSim" & vbCrLf & "Version " & Application.ProductVersion
+        lblProduct.Text = "DiveSim" & vbCrLf & "Version " & My.Application.Info.Version.ToString()
     End Sub
 
     Private Sub btnUpgrade_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUpgrade.Click
