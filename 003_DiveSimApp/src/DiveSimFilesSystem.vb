@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Xml.Serialization
-
 Namespace Global.DiveSimFilesSystem
 
     ''' <summary>
@@ -63,39 +60,39 @@ Namespace Global.DiveSimFilesSystem
         End Function
 
         Public Shared Function GetPCSimulationFilesList(ByVal group As String) As String()
-            Return GetDives(Path.Combine(GetPCSimulationsDirectory(), group))
+            Return GetDives(IO.Path.Combine(GetPCSimulationsDirectory(), group))
         End Function
 
         Public Shared Function GetUDISimulationFilesList(ByVal serial As String) As String()
-            Return GetDives(Path.Combine(GetUDISimulationsDirectory(), serial))
+            Return GetDives(IO.Path.Combine(GetUDISimulationsDirectory(), serial))
         End Function
 
         Public Shared Function GetUDILogFilesList(ByVal serial As String) As String()
-            Return GetDives(Path.Combine(GetUDILogsDirectory(), serial))
+            Return GetDives(IO.Path.Combine(GetUDILogsDirectory(), serial))
         End Function
 
         Public Shared Function LoadPCSimulation(ByVal group As String, ByVal file As String) As String
-            Return DiveSimApp.files.fRead(Path.Combine(GetPCSimulationsDirectory(), group, file & ".pridevio"))
+            Return DiveSimApp.files.fRead(IO.Path.Combine(GetPCSimulationsDirectory(), group, file & ".pridevio"))
         End Function
 
         Public Shared Function LoadUDISimulation(ByVal serial As String, ByVal file As String) As String
-            Return DiveSimApp.files.fRead(Path.Combine(GetUDISimulationsDirectory(), serial, file & ".pridevio"))
+            Return DiveSimApp.files.fRead(IO.Path.Combine(GetUDISimulationsDirectory(), serial, file & ".pridevio"))
         End Function
 
         Public Shared Function LoadUDILog(ByVal serial As String, ByVal file As String) As String
-            Return DiveSimApp.files.fRead(Path.Combine(GetUDILogsDirectory(), serial, file & ".pridevio"))
+            Return DiveSimApp.files.fRead(IO.Path.Combine(GetUDILogsDirectory(), serial, file & ".pridevio"))
         End Function
 
         Private Shared Function GetDirectory(ByVal name As String) As String
-            Dim folder As String = Path.Combine(Directory.GetCurrentDirectory(), name)
-            Directory.CreateDirectory(folder)
+            Dim folder As String = IO.Path.Combine(IO.Directory.GetCurrentDirectory(), name)
+            IO.Directory.CreateDirectory(folder)
             Return folder
         End Function
 
         Private Shared Function GetGroups(ByVal folder As String) As String()
-            Dim names() As String = Directory.GetDirectories(folder)
+            Dim names() As String = IO.Directory.GetDirectories(folder)
             For i As Integer = 0 To names.Length - 1
-                names(i) = Path.GetFileName(names(i))
+                names(i) = IO.Path.GetFileName(names(i))
             Next
             Array.Sort(names)
             Return names
@@ -105,9 +102,9 @@ Namespace Global.DiveSimFilesSystem
         ''' The dive files of a group, without their .pridevio ending.
         ''' </summary>
         Private Shared Function GetDives(ByVal folder As String) As String()
-            Dim names() As String = Directory.GetFiles(folder, "*.pridevio")
+            Dim names() As String = IO.Directory.GetFiles(folder, "*.pridevio")
             For i As Integer = 0 To names.Length - 1
-                names(i) = Path.GetFileNameWithoutExtension(names(i))
+                names(i) = IO.Path.GetFileNameWithoutExtension(names(i))
             Next
             Array.Sort(names)
             Return names
@@ -140,14 +137,14 @@ Namespace Global.DiveSimFilesSystem
         Public itsGroups As New List(Of String)
 
         Public Shared Function Read(ByVal path As String) As UsersGroupsFile
-            Using stream As New FileStream(path, FileMode.Open, FileAccess.Read)
-                Return CType(New XmlSerializer(GetType(UsersGroupsFile)).Deserialize(stream), UsersGroupsFile)
+            Using stream As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read)
+                Return CType(New Xml.Serialization.XmlSerializer(GetType(UsersGroupsFile)).Deserialize(stream), UsersGroupsFile)
             End Using
         End Function
 
         Public Sub Write(ByVal path As String)
-            Using stream As New FileStream(path, FileMode.Create)
-                Call New XmlSerializer(GetType(UsersGroupsFile)).Serialize(stream, Me)
+            Using stream As New IO.FileStream(path, IO.FileMode.Create)
+                Call New Xml.Serialization.XmlSerializer(GetType(UsersGroupsFile)).Serialize(stream, Me)
             End Using
         End Sub
     End Class
@@ -159,14 +156,14 @@ Namespace Global.DiveSimFilesSystem
         Public itsEntries(13) As String
 
         Public Shared Function Read(ByVal path As String) As UsersGroupFile
-            Using stream As New FileStream(path, FileMode.Open, FileAccess.Read)
-                Return CType(New XmlSerializer(GetType(UsersGroupFile)).Deserialize(stream), UsersGroupFile)
+            Using stream As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read)
+                Return CType(New Xml.Serialization.XmlSerializer(GetType(UsersGroupFile)).Deserialize(stream), UsersGroupFile)
             End Using
         End Function
 
         Public Sub Write(ByVal path As String)
-            Using stream As New FileStream(path, FileMode.Create)
-                Call New XmlSerializer(GetType(UsersGroupFile)).Serialize(stream, Me)
+            Using stream As New IO.FileStream(path, IO.FileMode.Create)
+                Call New Xml.Serialization.XmlSerializer(GetType(UsersGroupFile)).Serialize(stream, Me)
             End Using
         End Sub
     End Class

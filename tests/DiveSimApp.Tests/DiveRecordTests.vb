@@ -1,6 +1,3 @@
-Imports System.IO
-Imports DiveSimFilesSystem
-
 Public Class DiveRecordTests
 
     <Fact>

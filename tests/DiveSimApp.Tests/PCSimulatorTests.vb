@@ -1,5 +1,3 @@
-Imports System.IO
-
 Public Class PCSimulatorTests
 
     Private Shared Sub Tick(ByVal sim As DiveSimulatorWindow, ByVal seconds As Integer)
