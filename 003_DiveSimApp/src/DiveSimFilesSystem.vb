@@ -131,41 +131,36 @@ Namespace Global.DiveSimFilesSystem
     End Class
 
     ''' <summary>
-    ''' The index of the user or message groups kept on the PC, as a plain XML file.
+    ''' A plain XML file holding one object of type T.
     ''' </summary>
-    Public Class UsersGroupsFile
-        Public itsGroups As New List(Of String)
-
-        Public Shared Function Read(ByVal path As String) As UsersGroupsFile
+    Public MustInherit Class XmlFile(Of T)
+        Public Shared Function Read(ByVal path As String) As T
             Using stream As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read)
-                Return CType(New Xml.Serialization.XmlSerializer(GetType(UsersGroupsFile)).Deserialize(stream), UsersGroupsFile)
+                Return CType(New Xml.Serialization.XmlSerializer(GetType(T)).Deserialize(stream), T)
             End Using
         End Function
 
         Public Sub Write(ByVal path As String)
             Using stream As New IO.FileStream(path, IO.FileMode.Create)
-                Call New Xml.Serialization.XmlSerializer(GetType(UsersGroupsFile)).Serialize(stream, Me)
+                Call New Xml.Serialization.XmlSerializer(GetType(T)).Serialize(stream, Me)
             End Using
         End Sub
     End Class
 
     ''' <summary>
-    ''' One group's entries (14 user names or 13 messages), as a plain XML file.
+    ''' The index of the user or message groups kept on the PC.
+    ''' </summary>
+    Public Class UsersGroupsFile
+        Inherits XmlFile(Of UsersGroupsFile)
+        Public itsGroups As New List(Of String)
+    End Class
+
+    ''' <summary>
+    ''' One group's entries: 14 user names or 13 messages.
     ''' </summary>
     Public Class UsersGroupFile
+        Inherits XmlFile(Of UsersGroupFile)
         Public itsEntries(13) As String
-
-        Public Shared Function Read(ByVal path As String) As UsersGroupFile
-            Using stream As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read)
-                Return CType(New Xml.Serialization.XmlSerializer(GetType(UsersGroupFile)).Deserialize(stream), UsersGroupFile)
-            End Using
-        End Function
-
-        Public Sub Write(ByVal path As String)
-            Using stream As New IO.FileStream(path, IO.FileMode.Create)
-                Call New Xml.Serialization.XmlSerializer(GetType(UsersGroupFile)).Serialize(stream, Me)
-            End Using
-        End Sub
     End Class
 
 End Namespace
