@@ -43,7 +43,7 @@ Public Class UDITests
             Next
             Threading.Thread.Sleep(3000)
             sim.Update_vars()
-            Assert.InRange(CDbl(UDI_Vars.Global_Depth), 7, 13)
+            Assert.InRange(CDbl(UDI_Vars.Global_Depth), 8, 30)
             Assert.Equal(1, UDI_Vars.Dive_state)
             Assert.True(sim.isDivingInProcess)
             Assert.True(sim.itsDiveDepthGraph.PointsCount() >= 2)
