@@ -358,7 +358,7 @@ def_prob:
 			Log_Depth_No_points = (Log_Dive_Time * 60) / Log_Depth_sampling
 			For i = 0 To Log_Depth_No_points + 1
 				If i < Log_Depth_No_points Then
-					log_depth(i) = Val(ss(40 + i + 1))
+					log_depth(i) = Val(ss(40 + i))
 				Else : log_depth(i) = 0.0#
 				End If
 			Next i

@@ -1078,6 +1078,7 @@ Module RGBM_PRIDEVIO
     UDI_Alpha = Buffer(1)
     UDI_Conserv_Level = Buffer(2)
     UDI_Dive_Control_Reg = Buffer(3)
+    Gauge_Mode_State = (UDI_Dive_Control_Reg And UDI_Control_Reg.Gauge_Mode) <> 0
 
     Call Load_Diving_Config(theDiveSimulatorWindow)
 

@@ -571,11 +571,11 @@ Public Class itsDiveSimMainWindow
     End Sub
 
     ''' <summary>
-    ''' activeWindow is left as it was, so the Database button's hover and click still follow the
-    ''' previous screen.
+    ''' Shows the database screen's UDI Logbook and makes it the active screen.
     ''' </summary>
     Public Sub OnDatabaseUDILog() Implements IDiveDisplayer.OnDatabaseUDILog
         ShowWindow(itsDatabaseWindow)
+        activeWindow = 2
 
         itsDatabaseWindow.btnUDILogbook_Click(Me, Nothing)
 

@@ -5,7 +5,7 @@ Public Class DiveRecordTests
         Dim folder As String = Harness.EnterNewFolder()
         PRIDEVIO_Database.dbPath = Path.Combine(folder, "Reef")
         Dim header As New LogHeaderFile With {.SN = "pcsim", .Dive_Counter = 2, .Year = 26, .Month = 12, .Date = 5,
-            .Hour = 9, .Minute = 7, .Fo2 = 32, .Eta = 9, .Conserv_level = 2, .Dive_timer = 3, .Depth_sampling = 60, .Dmax = 24.5}
+            .Hour = 9, .Minute = 7, .Fo2 = 32, .Eta = 9, .Conserv_level = 2, .Dive_timer = 5, .Depth_sampling = 60, .Dmax = 24.5}
         header.Pn_Start(0) = 2022
         header.Pn_End(8) = 3001
         For Each depth As Double In New Double() {-1.8, -12.5, -24.5, -6, -0.5}
@@ -22,8 +22,8 @@ Public Class DiveRecordTests
         Assert.Equal(2022, UDI_Vars.Log_Start_Pn(0))
         Assert.Equal(3001, UDI_Vars.Log_End_Pn(8))
         Assert.Equal(24.5, UDI_Vars.Log_Dmax)
-        ' The replay reads one point a minute after the first, as positive depths, then the surface.
-        Assert.Equal(New Double() {12.5, 24.5, 6, 0, 0}, UDI_Vars.Log_Depth.Take(5).ToArray())
+        ' The replay reads one point a minute from the first, as positive depths, then the surface.
+        Assert.Equal(New Double() {1.8, 12.5, 24.5, 6, 0.5, 0}, UDI_Vars.Log_Depth.Take(6).ToArray())
     End Sub
 
     <Fact>
@@ -65,9 +65,9 @@ Public Class DiveRecordTests
             Assert.Equal(7, sim.itsDiveDepthGraph.PointsCount())
             Assert.True(sim.trackCursor.Visible)
             Assert.Equal(6, sim.trackCursor.Maximum)
-            Assert.Equal("10.0", UDI_Vars.Global_Depth)
+            Assert.Equal("2.0", UDI_Vars.Global_Depth)
             sim.trackCursor.Value = 1
-            Assert.Equal("20.0", UDI_Vars.Global_Depth)
+            Assert.Equal("10.0", UDI_Vars.Global_Depth)
             Assert.Equal(1, UDI_Vars.Global_Dive_Time)
             Assert.Equal(1, UDI_Vars.Dive_state)
             sim.trackCursor.Value = 6

@@ -25,10 +25,15 @@ Public Class UDITests
     <Fact>
     Public Sub TheUDISimulatorShowsTheUnitsSettingsAndEachPollShowsItsDive()
         Harness.EnterNewFolder()
-        Harness.PlugInUDI("settings 32 1 0 9")
+        Harness.PlugInUDI("settings 32 1 0 73")
         Using main As New itsDiveSimMainWindow
             main.Show()
             Harness.Raise(main, "btnUDISimulator_Click")
+            Assert.True(UDI_Vars.Gauge_Mode_State)
+            Harness.Raise(main, "btnPCSimulator_Click")
+            Harness.PlugInUDI("settings 32 1 0 9")
+            Harness.Raise(main, "btnUDISimulator_Click")
+            Assert.False(UDI_Vars.Gauge_Mode_State)
             Dim sim As DiveSimulatorWindow = main.itsDiveSimulatorWindow
             Assert.Equal(UDI_Vars.MODE_UDI_SIMULATOR, UDI_Vars.Mode)
             ' Read_Dive_Settings: fO2 32 %, altitude index 1, conservatism 0, salt water and deep stops.
@@ -69,8 +74,8 @@ Public Class UDITests
             Assert.Empty(FilesManager.GetUDILogsList())
             Assert.True(main.itsDatabaseWindow.Visible)
 
-            Harness.Raise(main, "btnPCSimulator_Click")
             Harness.Raise(main, "btnManageUDI_Click")
+            Assert.True(manage.Visible)
             manage.listLogs.Items(1).Checked = True
             manage.listLogs.Items(4).Checked = True
             Harness.Raise(manage, "btnGetFromUDI_Click")
