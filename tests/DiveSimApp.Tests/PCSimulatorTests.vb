@@ -69,7 +69,9 @@ Public Class PCSimulatorTests
         Assert.Equal(1, Directory.GetFiles(PRIDEVIO_Database.dbPath).Length)
         PRIDEVIO_Database.Load_From_Stream_PC(File.ReadAllText(Directory.GetFiles(PRIDEVIO_Database.dbPath)(0)))
         Assert.Equal(UDI_Vars.Log_Dive_Time, first.Dive_timer)
-        Assert.InRange(UDI_Vars.Log_Depth(2), 24.5, 25.5)
+        For i As Integer = 0 To 2
+            Assert.Equal(-CDbl(first.Depths(i)), UDI_Vars.Log_Depth(i), 6)
+        Next
         main.Close()
     End Sub
 
