@@ -29,7 +29,7 @@ namespace Sounder
 			// Without SND_ASYNC this call blocks until the file finishes, so the counter drops
 			// only after playback ends.
 			PlaySound(itsWav, IntPtr.Zero, 0x00020000); // SND_FILENAME
-			cnt_plays--;
+			Interlocked.Decrement(ref cnt_plays);
 		}
 
 		public static void Play(string wav)
@@ -38,7 +38,7 @@ namespace Sounder
 			// through 3, so a fifth starts and a sixth is dropped.
 			if (cnt_plays>3)
 				return;
-			cnt_plays++;
+			Interlocked.Increment(ref cnt_plays);
 			Sound s= new Sound();
 			s.Start(wav);
 		}

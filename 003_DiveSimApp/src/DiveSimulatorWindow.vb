@@ -143,6 +143,7 @@ Public Class DiveSimulatorWindow
                 ' count to 0.
                 UDI_Vars.PPO2_Violation_cnt = UDI_Vars.PPO2_Violation_cnt + 1
             Else
+                UDI_Vars.Arrows_state = 0
                 UDI_Vars.PPO2_Violation_cnt = 0
             End If
             If UDI_Vars.Deco_stop_flag = 1 Then
@@ -177,7 +178,6 @@ Public Class DiveSimulatorWindow
                     UDI_Vars.Arrows_state = 3
                 End If
             Else
-                UDI_Vars.Arrows_state = 0
                 UDI_Vars.Deco_Stop_state = 0
             End If
 
@@ -209,7 +209,6 @@ Public Class DiveSimulatorWindow
                     UDI_Vars.Arrows_state = 3 ' down arrow
                 End If
             Else
-                UDI_Vars.Arrows_state = 0 ' no arrow
                 UDI_Vars.Safty_Stop_state = 0 ' no stop
                 UDI_Vars.Deep_Stop_state = 0 ' no stop
             End If ' simulate recommended stop
@@ -454,21 +453,11 @@ Public Class DiveSimulatorWindow
         Temp_Dive_depth_cache = FormatNumber((UDI_Vars.UDI_Depth / 256), 1)
         UDI_Vars.Global_Depth = Temp_Dive_depth_cache
 
-        If isUnitsInFeets = True Then
-            UDI_Vars.Global_Depth = (Math.Round(((Temp_Dive_depth_cache * 328) / 100))).ToString
-        End If
-
         If isDivingInProcess = True Then
             UDI_Vars.Global_Dmax = FormatNumber(UDI_Vars.UDI_Dmax / 256, 1)
-            If isUnitsInFeets = True Then
-                UDI_Vars.Global_Dmax = Math.Round(Val(UDI_Vars.Global_Dmax) * 328 / 100).ToString
-            End If
         Else
             UDI_Vars.Global_EAN = sclEAN.Value.ToString & "%"
             UDI_Vars.Global_PO2 = Max_depth_txt.Text
-            If isUnitsInFeets = True Then
-                UDI_Vars.Global_PO2 = Math.Round(Val(UDI_Vars.Global_PO2) * 328 / 100).ToString
-            End If
         End If
         If isDivingInProcess = True Then
             UDI_Vars.Global_Dive_Time = UDI_Vars.UDI_Dive_Time ' Global variable for updating  Dive Time display at timer sub
@@ -515,7 +504,7 @@ Public Class DiveSimulatorWindow
                         UDI_Vars.Deep_Stop_state = 1
                     End If
                     UDI_Vars.Global_Safety_Stop_Time = UDI_Vars.UDI_Recommended_stop_time
-                    UDI_Vars.Global_Safety_Stop_Depth = UDI_Vars.UDI_Recommended_stop
+                    UDI_Vars.Global_Safety_Stop_Depth = GetDistanceInCurrentUnits(UDI_Vars.UDI_Recommended_stop)
                 End If
 
             Else
@@ -532,7 +521,7 @@ Public Class DiveSimulatorWindow
                     End If
                 End If
                 UDI_Vars.Global_Safety_Stop_Time = UDI_Vars.UDI_Recommended_stop_time
-                UDI_Vars.Global_Safety_Stop_Depth = UDI_Vars.UDI_Recommended_stop
+                UDI_Vars.Global_Safety_Stop_Depth = GetDistanceInCurrentUnits(UDI_Vars.UDI_Recommended_stop)
 
                 If UDI_Vars.UDI_no_deco_time > 250 Then
                     UDI_Vars.Global_no_deco_time = "---"
@@ -669,13 +658,7 @@ Public Class DiveSimulatorWindow
         UDI_Vars.Global_Depth = FormatNumber(-UDI_Vars.Mem_Depth(UDI_Vars.Log_Dive_Pointer), 1)
         ' Mem_Depth is negated wherever it is used here, i.e. it holds depth as a negative value
         ' below the surface.
-        If isUnitsInFeets = True Then
-            UDI_Vars.Global_Depth = (Math.Round(((Val(UDI_Vars.Global_Depth) * 328) / 100))).ToString
-        End If
         UDI_Vars.Global_Dmax = FormatNumber(UDI_Vars.Dmax, 1)
-        If isUnitsInFeets = True Then
-            UDI_Vars.Global_Dmax = (Math.Round(((Val(UDI_Vars.Global_Dmax) * 328) / 100))).ToString
-        End If
         UDI_Vars.Global_Dive_Time = UDI_Vars.Mem_Dive_Time(UDI_Vars.Log_Dive_Pointer)
         'correcting no deco time warning
         If UDI_Vars.Mem_no_deco_time(UDI_Vars.Log_Dive_Pointer) > 300 Then
@@ -1308,7 +1291,7 @@ Public Class DiveSimulatorWindow
         itsCurrentLogHeaderFile.Time2Fly = UDI_Vars.Time2fly
         itsCurrentLogHeaderFile.CNS_out = UDI_Vars.Cns
         itsCurrentLogHeaderFile.OUT_out = UDI_Vars.total_sit
-        itsCurrentLogHeaderFile.f0_out = UDI_Vars.f0
+        itsCurrentLogHeaderFile.f0_out = Int(4096 * UDI_Vars.f0)
         itsCurrentLogHeaderFile.f0_X = Int(4096 * UDI_Vars.f_depth)
         Dim n As Integer
         For n = 0 To 8

@@ -111,7 +111,7 @@ Public Class ManageUDILogWindow
 
                     LogDateStr = PRIDEVIO_Database.CreateDiveNameFromNewHeader(log_header_Val)
                     ListLogs.Items.Add(LogDateStr)
-                    ListLogs.Items.Item(ListLogs.Items.Count - 1).Tag = header_log(1)
+                    ListLogs.Items.Item(ListLogs.Items.Count - 1).Tag = header_log(8 * i + 1)
                 End If
                 i = i + 1
             End While

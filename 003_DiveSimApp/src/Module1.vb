@@ -415,7 +415,7 @@ Module Module1
     ''' <summary>
     ''' Single read with no retry. Unlike Receive_String, this does not clear strLoggerBuffer or
     ''' lngTotalBytesRead, so the returned text is everything gathered since the last Receive_String
-    ''' plus this read. A zero-byte read (timeout) and a driver error both throw READ_TIMEOUT.
+    ''' plus this read. A zero-byte read (timeout) throws READ_TIMEOUT, a driver error FTDI_READ_ERROR.
     ''' </summary>
     Function Receive_StringEx(ByRef Length As Integer) As String
         ' These locals hide the module fields of the same name, so this function leaves the
@@ -433,7 +433,7 @@ Module Module1
                 Throw New Exception_UdiConnectionFailed(Exception_UdiConnectionFailed.Reason.READ_TIMEOUT)
             End If
         Else
-            Throw New Exception_UdiConnectionFailed(Exception_UdiConnectionFailed.Reason.READ_TIMEOUT)
+            Throw New Exception_UdiConnectionFailed(Exception_UdiConnectionFailed.Reason.FTDI_READ_ERROR)
         End If
 
         Receive_StringEx = strLoggerBuffer
@@ -542,6 +542,7 @@ Module Module1
             TimeOut2ms = False
             Exit Function
         End If
+        TimeOut2ms = True
     End Function
     Function TimeOut1ms() As Boolean
 
@@ -549,6 +550,7 @@ Module Module1
             TimeOut1ms = False
             Exit Function
         End If
+        TimeOut1ms = True
     End Function
 
     ''' <summary>
@@ -609,12 +611,11 @@ Module Module1
             SerialNumber = Mid(SnFound, 1, 20)
         End If
 
-        ' An empty result makes SerialNumber(0) throw. After the prefix, Substring(0, 20) needs at
-        ' least 19 original characters. For example, "N" plus 19 characters becomes "ON" plus the
-        ' first 18 of them.
-        If SerialNumber(0) = "N" Then
+        ' After the prefix the serial is cut to 20 characters. For example, "N" plus 19 characters
+        ' becomes "ON" plus the first 18 of them.
+        If Left(SerialNumber, 1) = "N" Then
             SerialNumber = "O" + SerialNumber
-            SerialNumber = SerialNumber.Substring(0, 20)
+            SerialNumber = Left(SerialNumber, 20)
         End If
         ClosePort()
         Return SerialNumber
@@ -769,12 +770,12 @@ Module Module1
         ' Chr(14) and Chr(5).
         HWsn = Mid(HWsn, 1, 15) + Chr(Hr) + Chr(Min) + Chr(Month) + Chr(Day) + Chr(Yr)
         OpenPort()
-        SendChar_FT(255)
-        SendChar_FT(&H51)  'Write Mode '
+        UpdateRTC = SendChar_FT(255)
+        UpdateRTC = SendChar_FT(&H51) And UpdateRTC  'Write Mode '
 
-        ' The record is sent only after both prefix bytes have been sent. Their echo results are
-        ' not checked here.
-        Send_String(HWsn, 20)
+        ' The record is sent only after both prefix bytes have been sent, whatever their echoes;
+        ' True only when both echoes and the write succeed.
+        UpdateRTC = Send_String(HWsn, 20) And UpdateRTC
         ClosePort()
     End Function
 
@@ -846,8 +847,10 @@ Module Module1
         Dim BootVerString As String
         BootVerString = Receive_String(ToRead)
         TheHwVersion = Mid(BootVerString, 1, 22)
-        ' If fewer than 23 characters were received, Mid returns an empty string and Asc throws.
+        ' Fewer than 23 characters received means the version was not read.
+        If Len(BootVerString) < 23 Then Return False
         iadfaByte = Asc(Mid(BootVerString, 23, 1))
+        Return True
     End Function
 
     ''' <summary>
@@ -895,9 +898,10 @@ Module Module1
         ftStatus = FT_Write_Bytes(lngHandle, x, 256, lngBytesWritten) 'First One Write Cycle   Ok
         Str = "3"
         TmpLen = 1
-        ' The reply comes from Receive_StringEx, so it includes any text already in
-        ' strLoggerBuffer. It throws rather than returning False when nothing arrives within the
+        ' The reply comes from Receive_StringEx, which adds to strLoggerBuffer, so the buffer is
+        ' emptied first. It throws rather than returning False when nothing arrives within the
         ' read timeout.
+        strLoggerBuffer = ""
         MicroReplyString = Receive_StringEx(TmpLen)
 
         If MicroReplyString = Str Then

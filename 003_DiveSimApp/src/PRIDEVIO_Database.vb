@@ -28,7 +28,7 @@ Module PRIDEVIO_Database
 		MkDir(dbPath & "\" & sn)
 def_prob: 
 		
-		title = dbPath & sn & "\" & d & "_" & index & "_" & ".pridevio"
+		title = dbPath & "\" & sn & "\" & sn & "_" & d & "_" & index & "_" & ".pridevio"
 		rowdata = sn & vbTab & d & vbTab & index & vbTab
 		For i = 0 To UBound(dd)
 			rowdata = rowdata & dd(i) & vbTab
@@ -266,7 +266,7 @@ def_prob:
 		dd(21) = Log_Depth_sampling
 		dd(22) = Log_Dmax
 		dd(23) = Log_Time2Fly
-		dd(24) = CShort(cns_out)
+		dd(24) = CShort(Log_CNS_out)
 		dd(25) = Log_Total_SIT
 		dd(26) = Log_F0_out
 		dd(27) = Log_F0_X
@@ -325,7 +325,7 @@ def_prob:
 			
 			Log_Dive_number = Val(ss(2))
 			Log_Year = Val(Mid(d, 5, 2))
-			Log_Month = Val(Mid(d, 3, 3))
+			Log_Month = Val(Mid(d, 3, 2))
 			Log_Date = Val(Mid(d, 1, 2))
 			log_hour = Val(ss(3))
 			Log_Minute = Val(ss(4))
@@ -380,7 +380,7 @@ def_prob:
 			' Field k of the saved dd array sits at ss(k + 3), after serial, date and dive number.
 			Log_Dive_number = Val(ss(2))
 			Log_Year = Val(Mid(d, 5, 2))
-			Log_Month = Val(Mid(d, 3, 3))
+			Log_Month = Val(Mid(d, 3, 2))
 			Log_Date = Val(Mid(d, 1, 2))
 			log_hour = Val(ss(3))
 			Log_Minute = Val(ss(4))

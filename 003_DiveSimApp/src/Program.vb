@@ -312,11 +312,17 @@ Module Program
         myFT_Write_Byte(66)
         Dim bootAnswer As String = ""
 
-        'repeat reading until you receive something
-        While bootAnswer = ""
+        'repeat reading until you receive something, 10 times at most
+        Dim tries As Integer = 0
+        While bootAnswer = "" And tries < 10
             wait(500)
             bootAnswer = Receive_String(1)
+            tries = tries + 1
         End While
+        If bootAnswer = "" Then
+            ClosePort()
+            Throw New Exception_UdiConnectionFailed(Exception_UdiConnectionFailed.Reason.READ_TIMEOUT)
+        End If
 
         SendChar_FT(&HFFs)
         SendChar_FT(50)

@@ -26,7 +26,7 @@ Module Program2
         Dim path As String = Nothing
 
         Dim subKey As Microsoft.Win32.RegistryKey
-        subKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\PRIDEVIO\DiveSim", True)
+        subKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\PRIDEVIO\DiveSim", False)
 
         Dim divesimFolder As String
         If Not IsNothing(subKey) Then
@@ -394,11 +394,17 @@ Module Program2
         myFT_Write_Byte(&H42)       ' for Bold
         '////////////////////////////////////////////////////////////////
         input_string = ""
-        ' Loops until a character arrives; there is no timeout here.
-        While input_string = ""
+        ' Loops until a character arrives, 10 times at most.
+        Dim tries As Integer = 0
+        While input_string = "" And tries < 10
             Pause(500)
             input_string = Receive_String(1)
+            tries = tries + 1
         End While
+        If input_string = "" Then
+            ClosePort()
+            Throw New Exception_UdiConnectionFailed(Exception_UdiConnectionFailed.Reason.READ_TIMEOUT)
+        End If
 
         char_u = &HFF
         SendChar_FT(char_u)                                                              ' print an indication

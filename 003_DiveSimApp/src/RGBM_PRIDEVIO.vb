@@ -489,9 +489,9 @@ Module RGBM_PRIDEVIO
         End If
 
         ' A norm below 1 pulls the M-value toward surface saturation Ps and the slope toward 0.79.
-        MM0(i) = (norm * Cnserv * MM0(i)) + ((1 - norm) * Ps)
+        MM0(i) = (norm * Cnserv * M0(i)) + ((1 - norm) * Ps)
 
-        dMM(i) = (norm * Cnserv * dMM(i)) + (0.79 * (1 - norm))
+        dMM(i) = (norm * Cnserv * dM(i)) + (0.79 * (1 - norm))
 
         ' Off-gassing toward Ps over SIT minutes.
         Pn(i) = Ps + ((Pn(i) - Ps) * Math.Exp(-(0.693 / Thalf_n(i)) * SIT))
@@ -509,8 +509,8 @@ Module RGBM_PRIDEVIO
       total_sit = 0 : f0 = 1 : f_sit = 1 : f_total_sit = 1 : f_depth = 1
 
       For i = 0 To Nd - 1
-        MM0(i) = MM0(i) * Cnserv
-        dMM(i) = dMM(i) * Cnserv
+        MM0(i) = M0(i) * Cnserv
+        dMM(i) = dM(i) * Cnserv
         Pn(i) = Ps
       Next
     End If
@@ -873,6 +873,7 @@ Module RGBM_PRIDEVIO
 
     ' A final zero depth is appended after the last sample.
     Log_Depth(Log_Depth_No_points + 1) = 0
+    Return True
 
   End Function
 
@@ -1018,36 +1019,36 @@ Module RGBM_PRIDEVIO
     UDI_O2_max_depth = Bytes2Int(Buffer, i)
 
     Dim myBoolean As Boolean
-    myBoolean = (0) + (1)
+    myBoolean = UDI_Status_reg And ((0) + (1))
     Dive_state = IIf(myBoolean, 1, 0)
 
-    myBoolean = (1) + (2) + (4)
+    myBoolean = UDI_Status_reg And ((1) + (2) + (4))
     No_Deco_state = IIf(myBoolean, 1, 0)
 
-    myBoolean = (4)
+    myBoolean = UDI_Status_reg And (4)
     Ascent_violation_state = IIf(myBoolean, True, False)
 
-    myBoolean = (8)
+    myBoolean = UDI_Status_reg And (8)
     Safty_Stop_state = IIf(myBoolean, 1, 0)
 
-    myBoolean = (16)
+    myBoolean = UDI_Status_reg And (16)
     Deep_Stop_state = IIf(myBoolean, 1, 0)
 
-    myBoolean = (32)
+    myBoolean = UDI_Status_reg And (32)
     Deco_Stop_state = IIf(myBoolean, 1, 0)
 
     Arrows_state = 0
-    myBoolean = (256)
+    myBoolean = UDI_Status_reg And (256)
     If myBoolean Then
       Arrows_state = 1
     End If
 
-    myBoolean = (128)
+    myBoolean = UDI_Status_reg And (128)
     If myBoolean Then
       Arrows_state = 2
     End If
 
-    myBoolean = (64)
+    myBoolean = UDI_Status_reg And (64)
     If myBoolean Then
       Arrows_state = 3
     End If
@@ -1448,6 +1449,7 @@ Module RGBM_PRIDEVIO
           Fatal_Error_LogIndex = Short.MaxValue
           PPO2_Error_LogIndex = Short.MaxValue
 
+          PPO2_Error_State = False
           Fatal_Error_State = False
 
           Mem_Fatal_Error(i) = 0

@@ -136,7 +136,7 @@ Public Class UdiComm
         Dim readCmd As Byte
         Try
 
-            For i = 0 To numberOfItems - 3
+            For i = 0 To numberOfItems - 1
                 ' allStrings holds the items back to back, each exactly length chars.
                 item = allStrings.Substring(i * length, length)
                 SendTextToUDI(i + 1, item, length)

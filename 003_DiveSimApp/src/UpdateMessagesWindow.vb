@@ -98,9 +98,9 @@ Public Class UpdateMessagesWindow
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         If listGroups.SelectedItems.Count = 0 Then Exit Sub
         Dim dialg As New EditMessagesDialog
-        ' Index 0 is treated as the UDI entry: its messages come from udiMessages and its name is
-        ' locked.
-        If listGroups.SelectedItems(0).Index > 0 Then
+        ' Index 0 is the UDI entry while connected: its messages come from udiMessages and its name
+        ' is locked.
+        If listGroups.SelectedItems(0).Index > 0 Or Not UDI_Vars.isUDIConnected Then
             dialg.txtGroup.Text = listGroups.SelectedItems(0).Text
             dialg.txtEntry1.Text = lblEntry1.Text
             dialg.txtEntry2.Text = lblEntry2.Text
@@ -133,7 +133,11 @@ Public Class UpdateMessagesWindow
             dialg.txtEntry13.Text = udiMessages(12)
         End If
         If dialg.ShowDialog() <> DialogResult.Cancel Then
-            If listGroups.SelectedItems(0).Index = 0 Then
+            If dialg.txtGroup.Text <> listGroups.SelectedItems(0).Text AndAlso IsNameExist(dialg.txtGroup.Text) Then
+                MessageBox.Show("'" + dialg.txtGroup.Text + "' already exist")
+                Exit Sub
+            End If
+            If listGroups.SelectedItems(0).Index = 0 And UDI_Vars.isUDIConnected Then
                 udiMessages(0) = dialg.txtEntry1.Text
                 udiMessages(1) = dialg.txtEntry2.Text
                 udiMessages(2) = dialg.txtEntry3.Text
@@ -164,7 +168,7 @@ Public Class UpdateMessagesWindow
             lblEntry13.Text = dialg.txtEntry13.Text
             ' Edits to the UDI entry stay in udiMessages and the fields until sent. Only other
             ' groups are written to disk.
-            If listGroups.SelectedItems(0).Index <> 0 Then
+            If listGroups.SelectedItems(0).Index <> 0 Or Not UDI_Vars.isUDIConnected Then
                 SaveGroups()
                 SaveGroup(dialg.txtGroup.Text)
             End If
@@ -419,8 +423,10 @@ works:
             ' removes it.
             If e.Label = "" Then
                 listGroups.Items(e.Item).Remove()
+                SaveGroups()
             ElseIf IsNameExist(e.Label) Then
                 MessageBox.Show("'" + e.Label + "' already exist")
+                e.CancelEdit = True
                 listGroups.Items(e.Item).BeginEdit()
             Else
                 listGroups.Items(e.Item).Text = e.Label
@@ -434,6 +440,7 @@ works:
         ElseIf e.Label <> "" Then
             If IsNameExist(e.Label) Then
                 MessageBox.Show("'" + e.Label + "' already exist")
+                e.CancelEdit = True
                 listGroups.Items(e.Item).BeginEdit()
             Else
                 listGroups.Items(e.Item).Text = e.Label

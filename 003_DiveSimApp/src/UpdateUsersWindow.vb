@@ -109,9 +109,9 @@ Public Class UpdateUsersWindow
         If listGroups.SelectedItems.Count = 0 Then Exit Sub
 
         Dim editDlg As New EditUsersDialog()
-        ' Rows after 0 edit the names shown in the labels. Row 0 edits udiUsers and its group name
-        ' is locked.
-        If listGroups.SelectedItems(0).Index > 0 Then
+        ' Saved groups edit the names shown in the labels. The device row (row 0 while connected)
+        ' edits udiUsers and its group name is locked.
+        If listGroups.SelectedItems(0).Index > 0 Or Not UDI_Vars.isUDIConnected Then
             editDlg.txtGroup.Text = listGroups.SelectedItems(0).Text
             editDlg.txtEntry1.Text = lblEntry1.Text
             editDlg.txtEntry2.Text = lblEntry2.Text
@@ -147,10 +147,14 @@ Public Class UpdateUsersWindow
         End If
 
         If editDlg.ShowDialog() = DialogResult.Cancel Then Exit Sub
+        If editDlg.txtGroup.Text <> listGroups.SelectedItems(0).Text AndAlso IsNameExist(editDlg.txtGroup.Text) Then
+            MessageBox.Show("'" & editDlg.txtGroup.Text & "' already exist")
+            Exit Sub
+        End If
 
-        ' Editing row 0 only changes udiUsers and the labels. Nothing is sent to the device until
-        ' Send is pressed.
-        If listGroups.SelectedItems(0).Index = 0 Then
+        ' Editing the device row only changes udiUsers and the labels. Nothing is sent to the
+        ' device until Send is pressed.
+        If listGroups.SelectedItems(0).Index = 0 And UDI_Vars.isUDIConnected Then
             udiUsers(0) = editDlg.txtEntry1.Text
             udiUsers(1) = editDlg.txtEntry2.Text
             udiUsers(2) = editDlg.txtEntry3.Text
@@ -182,9 +186,9 @@ Public Class UpdateUsersWindow
         lblEntry12.Text = editDlg.txtEntry12.Text
         lblEntry13.Text = editDlg.txtEntry13.Text
         lblEntry14.Text = editDlg.txtEntry14.Text
-        ' Row 0 is never written to a file. The group index is written before the group's own
-        ' file.
-        If listGroups.SelectedItems(0).Index <> 0 Then
+        ' The device row is never written to a file. The group index is written before the group's
+        ' own file.
+        If listGroups.SelectedItems(0).Index <> 0 Or Not UDI_Vars.isUDIConnected Then
             SaveGroups()
             SaveGroup(editDlg.txtGroup.Text)
         End If
@@ -450,6 +454,7 @@ L0:
             ' The comparison covers every row, including the one being edited and the device row.
             If IsNameExist(CStr(e.Label)) Then
                 MessageBox.Show("'" & CStr(e.Label) & "' already exist")
+                e.CancelEdit = True
                 listGroups.Items(e.Item).BeginEdit()
                 Exit Sub
             End If
@@ -467,6 +472,7 @@ L0:
         If e.Label <> "" Then
             If IsNameExist(CStr(e.Label)) Then
                 MessageBox.Show("'" & CStr(e.Label) & "' already exist")
+                e.CancelEdit = True
                 listGroups.Items(e.Item).BeginEdit()
                 Exit Sub
             End If

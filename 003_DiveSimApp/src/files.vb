@@ -67,7 +67,7 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
 
-        FileOpen(3, file, OpenMode.Binary)
+        FileOpen(3, file, OpenMode.Binary, OpenAccess.Read)
         ' Sized to the file length so that FileGet reads exactly that many characters.
         fRead = Space(LOF(3))
         FileGet(3, fRead)
@@ -87,7 +87,7 @@ ErrorHandler:
 
 #Region "file write"
     ''' <summary>
-    ''' Returns False only for an empty path.
+    ''' Returns False only for an empty path. An existing file is replaced, not overwritten in place.
     ''' </summary>
     Public Function StringToFile(ByRef file As String, ByRef toWrite As String) As Boolean
 
@@ -96,6 +96,7 @@ ErrorHandler:
         If (file = "") Then
             bOK = False
         Else
+            IO.File.Delete(file)
             FileOpen(2, file, OpenMode.Binary)
             FilePut(2, toWrite, 1)
             FileClose(2)

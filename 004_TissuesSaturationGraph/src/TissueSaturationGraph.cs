@@ -80,8 +80,10 @@ namespace TissuesSaturationGraph {
 			Color pen_color = GetPenColor(arrSaturationPercentages[bar_idx]);
 			Color brush_color = GetBrushColor(arrSaturationPercentages[bar_idx]);
 			
-			g.FillRectangle(new SolidBrush(brush_color), bar_xpos - 10, bar_ypos, 20, pictureGraph.Height - bar_ypos);
-			g.DrawRectangle(new Pen(pen_color), bar_xpos - 10, bar_ypos, 20, pictureGraph.Height - bar_ypos);
+			using (SolidBrush brush = new SolidBrush(brush_color))
+				g.FillRectangle(brush, bar_xpos - 10, bar_ypos, 20, pictureGraph.Height - bar_ypos);
+			using (Pen pen = new Pen(pen_color))
+				g.DrawRectangle(pen, bar_xpos - 10, bar_ypos, 20, pictureGraph.Height - bar_ypos);
 		
 			// Labels are updated during painting, so their text changes only when the graph
 			// repaints.

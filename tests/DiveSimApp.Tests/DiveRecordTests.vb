@@ -24,6 +24,30 @@ Public Class DiveRecordTests
         Assert.Equal(24.5, UDI_Vars.Log_Dmax)
         ' The replay reads one point a minute from the first, as positive depths, then the surface.
         Assert.Equal(New Double() {1.8, 12.5, 24.5, 6, 0.5, 0}, UDI_Vars.Log_Depth.Take(6).ToArray())
+
+        ' A shorter dive saved under the same name replaces the record whole.
+        header.Dive_timer = 1
+        header.Depths.RemoveRange(1, 4)
+        PRIDEVIO_Database.Save_Dive_From_LogHeaderFile(header)
+        PRIDEVIO_Database.dbPath = Path.Combine(folder, "Fresh")
+        PRIDEVIO_Database.Save_Dive_From_LogHeaderFile(header)
+        Assert.Equal(File.ReadAllText(Path.Combine(folder, "Fresh", "pcsim_0512260907_2_.pridevio")), File.ReadAllText(Path.Combine(folder, "Reef", "pcsim_0512260907_2_.pridevio")))
+    End Sub
+
+    <Fact>
+    Public Sub AUDILogIsSavedWithTheValuesItEndedWith()
+        Dim folder As String = Harness.EnterNewFolder()
+        PRIDEVIO_Database.dbPath = folder
+        PRIDEVIO_Database.dbIndexFName = Path.Combine(folder, "index.pridevio")
+        UDI_Vars.Log_SN_str = "2A0100345"
+        UDI_Vars.Log_Date = 2 : UDI_Vars.Log_Month = 1 : UDI_Vars.Log_Year = 25 : UDI_Vars.log_hour = 8 : UDI_Vars.Log_Minute = 0
+        UDI_Vars.Log_Dive_number = 7
+        UDI_Vars.Log_Dive_Time = 1 : UDI_Vars.Log_Depth_sampling = 60
+        UDI_Vars.Log_CNS_out = 12
+        PRIDEVIO_Database.Save_Dive()
+        UDI_Vars.Log_CNS_out = 0
+        PRIDEVIO_Database.Load_From_Stream_UDI(File.ReadAllText(Path.Combine(folder, "2A0100345", "2A0100345_0201250800_7_.pridevio")))
+        Assert.Equal(12, UDI_Vars.Log_CNS_out)
     End Sub
 
     <Fact>
@@ -66,8 +90,11 @@ Public Class DiveRecordTests
             Assert.True(sim.trackCursor.Visible)
             Assert.Equal(6, sim.trackCursor.Maximum)
             Assert.Equal("2.0", UDI_Vars.Global_Depth)
+            ' In feet the depth keeps its metres for the display to convert.
+            Harness.Raise(sim, "btnChange_Click")
             sim.trackCursor.Value = 1
             Assert.Equal("10.0", UDI_Vars.Global_Depth)
+            Assert.Equal("5", UDI_Vars.Global_Time_To_Surf)
             Assert.Equal(1, UDI_Vars.Global_Dive_Time)
             Assert.Equal(1, UDI_Vars.Dive_state)
             sim.trackCursor.Value = 6

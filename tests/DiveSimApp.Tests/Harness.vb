@@ -43,4 +43,22 @@ Module Harness
     Sub UnplugUDI()
         Environment.SetEnvironmentVariable("UDI_DEVICE", "none")
     End Sub
+
+    ''' <summary>
+    ''' Answers the modal dialogs that the next step opens, in turn: each one that shows gets the
+    ''' next answer run on it and then closes with OK.
+    ''' </summary>
+    Sub AnswerDialogs(ByVal ParamArray answers() As Action(Of Form))
+        Dim answered As New List(Of Form)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f))
+                                   If dialog Is Nothing Then Return
+                                   answered.Add(dialog)
+                                   If answered.Count = answers.Length Then timer.Dispose()
+                                   answers(answered.Count - 1)(dialog)
+                                   dialog.DialogResult = DialogResult.OK
+                               End Sub
+        timer.Start()
+    End Sub
 End Module

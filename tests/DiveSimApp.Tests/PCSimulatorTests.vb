@@ -12,6 +12,7 @@ Public Class PCSimulatorTests
         Dim main As New itsDiveSimMainWindow
         main.Show()
         Dim sim As DiveSimulatorWindow = main.itsDiveSimulatorWindow
+        sim.Conserv_level.SelectedIndex = 4
 
         For i As Integer = 1 To 10
             sim.cmdDown_Click(Nothing, Nothing)
@@ -52,6 +53,8 @@ Public Class PCSimulatorTests
 
         sitDialog.hoursPicker.Value = 1
         Harness.Raise(sitDialog, "btnYes_Click")
+        ' The next dive scales the slowest compartment's M-value by the conservatism once.
+        Assert.Equal(0.9 * UDI_Vars.M0(8), UDI_Vars.MM0(8), 6)
         Assert.Equal(1, sim.itsDivesList.Count)
         Assert.Equal("01:00", sim.itsUdiControl.itsUdiControl_NotDive.SIT.Text)
 
@@ -69,10 +72,28 @@ Public Class PCSimulatorTests
         Assert.Equal(1, Directory.GetFiles(PRIDEVIO_Database.dbPath).Length)
         PRIDEVIO_Database.Load_From_Stream_PC(File.ReadAllText(Directory.GetFiles(PRIDEVIO_Database.dbPath)(0)))
         Assert.Equal(UDI_Vars.Log_Dive_Time, first.Dive_timer)
+        ' f0 is kept in 1/4096 units, as at the start of the dive.
+        Assert.InRange(first.f0_out, 2048, 4096)
         For i As Integer = 0 To 2
             Assert.Equal(-CDbl(first.Depths(i)), UDI_Vars.Log_Depth(i), 6)
         Next
         main.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DeeperThanTheOxygenLimitTheUpArrowShows()
+        Harness.EnterNewFolder()
+        Using main As New itsDiveSimMainWindow
+            main.Show()
+            Dim sim As DiveSimulatorWindow = main.itsDiveSimulatorWindow
+            sim.sclEAN.Value = 50
+            For i As Integer = 1 To 10
+                sim.cmdDown_Click(Nothing, Nothing)
+            Next
+            Tick(sim, 130)
+            Assert.True(UDI_Vars.d > UDI_Vars.O2_Max_depth)
+            Assert.Equal(2, UDI_Vars.Arrows_state)
+        End Using
     End Sub
 
 End Class

@@ -59,6 +59,10 @@ Public Class UDISoftwareUpdateTests
 
         Assert.Equal("PRIDEVIO-A002-09", Program.StartProgram(udiFile, Nothing))
         Assert.Equal("PRIDEVIO-A002-09", Module1.Read_Software_Ver().Trim())
+
+        ' A unit that never answers the boot loader's reset fails the update instead of hanging it.
+        Harness.UnplugUDI()
+        Assert.Throws(Of Module1.Exception_UdiConnectionFailed)(Sub() Program.ProgramUDI(Nothing))
     End Sub
 
 End Class

@@ -19,6 +19,11 @@ Public Class UDITests
             Harness.Raise(main, "timerResetConnection_Tick")
             Assert.False(UDI_Vars.isUDIConnected)
             Assert.False(main.lblUdiSn.Visible)
+
+            ' A serial that begins with N shows with an O in front.
+            Harness.PlugInUDI("serial N0100345")
+            Harness.Raise(main, "timeCheckUDIConnection_Tick")
+            Assert.Equal("ON0100345", main.lblUdiSn.Text)
         End Using
     End Sub
 
@@ -42,13 +47,22 @@ Public Class UDITests
             Assert.Equal(4, sim.Conserv_level.SelectedIndex)
             Assert.True(sim.Check2.Checked)
             Assert.True(sim.Deep_stop_En.Checked)
+            ' At the surface the status register raises no stop and no arrow.
+            RGBM_PRIDEVIO.ReadParameters(sim)
+            Assert.Equal(0, UDI_Vars.Safty_Stop_state)
+            Assert.Equal(0, UDI_Vars.Arrows_state)
 
             For i As Integer = 1 To 10
                 sim.cmdDown_Click(Nothing, Nothing)
             Next
             Threading.Thread.Sleep(3000)
+            ' In feet the depth keeps its metres for the display to convert.
+            Harness.Raise(sim, "btnChange_Click")
             sim.Update_vars()
+            Assert.Equal(FormatNumber(UDI_Vars.UDI_Depth / 256, 1), UDI_Vars.Global_Depth)
             Assert.InRange(CDbl(UDI_Vars.Global_Depth), 8, 30)
+            sim.UpdateUdiDisplay()
+            Assert.True(sim.itsUdiControl.pictureUDISimulation.Visible)
             Assert.Equal(1, UDI_Vars.Dive_state)
             Assert.True(sim.isDivingInProcess)
             Assert.True(sim.itsDiveDepthGraph.PointsCount() >= 2)
@@ -60,7 +74,8 @@ Public Class UDITests
     Public Sub CheckedDivesAreDownloadedIntoTheUDILogbookAndReplayTheirOwnProfiles()
         Harness.EnterNewFolder()
         ' Slot 30 is dive 5 of the UDI's second page of 25.
-        Harness.PlugInUDI("dive 30 7 2025-01-02 08:00 60 21 0 2 8", "depths 3 9 12 9 4 1")
+        ' Its control register flags a fatal PPO2 error.
+        Harness.PlugInUDI("dive 30 7 2025-01-02 08:00 60 21 0 2 42", "depths 3 9 12 9 4 1")
         Using main As New itsDiveSimMainWindow
             main.Show()
             Harness.Raise(main, "btnManageUDI_Click")
@@ -88,6 +103,8 @@ Public Class UDITests
             main.OnUDILogDiveDisplay("2A0100345", dives(1))
             Assert.Equal(18, UDI_Vars.Log_Dmax)
             Assert.Equal(2, UDI_Vars.Log_Depth(0))
+            ' A clean log after the flagged one replays its recommended safety stop.
+            Assert.Contains(3S, UDI_Vars.Mem_Recommended_stop)
         End Using
     End Sub
 

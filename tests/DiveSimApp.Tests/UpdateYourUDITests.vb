@@ -47,4 +47,65 @@ Public Class UpdateYourUDITests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WithTheUDIUnpluggedTheFirstUsersGroupEditsAsAGroupAndATakenNameIsRefused()
+        Harness.EnterNewFolder()
+        Harness.UnplugUDI()
+        Using main As New itsDiveSimMainWindow
+            main.Show()
+            Harness.Raise(main, "btnUpdateYourUDI_Click")
+            Dim users As UpdateUsersWindow = main.itsUpdateYourUDIWindow.itsUpdateUsersWindow
+            For Each name As String In {"Club", "Course"}
+                Harness.Raise(users, "btnNewGroup_Click")
+                Harness.CallOn(users, "listGroups_AfterLabelEdit", users.listGroups, New LabelEditEventArgs(users.listGroups.Items.Count - 1, name))
+            Next
+            users.listGroups.Items(0).Selected = True
+
+            Harness.AnswerDialogs(Sub(f) CType(f, EditUsersDialog).txtEntry1.Text = "Anna")
+            Harness.Raise(users, "btnEdit_Click")
+            Assert.Equal("Anna", UsersGroupFile.Read(Path.Combine("Users", "Users_Club.xml")).itsEntries.GetValue(0))
+
+            Harness.AnswerDialogs(Sub(f) CType(f, EditUsersDialog).txtGroup.Text = "Course", Sub(f) Return)
+            Harness.Raise(users, "btnEdit_Click")
+            Assert.Equal("Club", users.listGroups.Items(0).Text)
+            Assert.NotEqual("Anna", UsersGroupFile.Read(Path.Combine("Users", "Users_Course.xml")).itsEntries.GetValue(0))
+
+            Dim rename As New LabelEditEventArgs(1, "Club")
+            Harness.AnswerDialogs(Sub(f) Return)
+            Harness.CallOn(users, "listGroups_AfterLabelEdit", users.listGroups, rename)
+            Assert.True(rename.CancelEdit)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WithTheUDIUnpluggedTheFirstMessagesGroupEditsAsAGroupAndATakenNameIsRefused()
+        Harness.EnterNewFolder()
+        Harness.UnplugUDI()
+        Using main As New itsDiveSimMainWindow
+            main.Show()
+            Harness.Raise(main, "btnUpdateYourUDI_Click")
+            Harness.Raise(main.itsUpdateYourUDIWindow, "btnYourUDIMessages_Click")
+            Dim messages As UpdateMessagesWindow = main.itsUpdateYourUDIWindow.itsUpdateMessagesWindow
+            For Each name As String In {"Reef", "Wreck"}
+                Harness.Raise(messages, "btnNewGroup_Click")
+                Harness.CallOn(messages, "listGroups_AfterLabelEdit", messages.listGroups, New LabelEditEventArgs(messages.listGroups.Items.Count - 1, name))
+            Next
+            messages.listGroups.Items(0).Selected = True
+
+            Harness.AnswerDialogs(Sub(f) CType(f, EditMessagesDialog).txtEntry1.Text = "Turtle")
+            Harness.Raise(messages, "btnEdit_Click")
+            Assert.Equal("Turtle", UsersGroupFile.Read(Path.Combine("Messages", "Messages_Reef.xml")).itsEntries.GetValue(0))
+
+            Harness.AnswerDialogs(Sub(f) CType(f, EditMessagesDialog).txtGroup.Text = "Wreck", Sub(f) Return)
+            Harness.Raise(messages, "btnEdit_Click")
+            Assert.Equal("Reef", messages.listGroups.Items(0).Text)
+            Assert.NotEqual("Turtle", UsersGroupFile.Read(Path.Combine("Messages", "Messages_Wreck.xml")).itsEntries.GetValue(0))
+
+            Dim rename As New LabelEditEventArgs(1, "Reef")
+            Harness.AnswerDialogs(Sub(f) Return)
+            Harness.CallOn(messages, "listGroups_AfterLabelEdit", messages.listGroups, rename)
+            Assert.True(rename.CancelEdit)
+        End Using
+    End Sub
+
 End Class
