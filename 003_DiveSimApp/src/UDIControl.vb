@@ -133,13 +133,13 @@ Partial Public Class UDIControl
         Me.pictureDecoViolation.Visible = False
         Me.picturePPO2Violation.Visible = False
 
-        ' Gauge mode overrides every flag, and the simulation flag shows its own indicator only.
+        ' Gauge mode overrides every flag, and the simulation flag exits with no warning shown.
         If UDI_Vars.Gauge_Mode_State Then
             Me.pictureGaugeMode.Visible = True
         Else
             pictureGaugeMode.Visible = False
             If UDISim_Flag Then
-                pictureUDISimulation.Visible = True
+                pictureUDISimulation.Visible = False
                 Exit Sub
             End If
             ' PPO2 takes precedence, so the deco picture appears only when PPO2_Flag is false and

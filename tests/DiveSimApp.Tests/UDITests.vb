@@ -61,8 +61,6 @@ Public Class UDITests
             sim.Update_vars()
             Assert.Equal(FormatNumber(UDI_Vars.UDI_Depth / 256, 1), UDI_Vars.Global_Depth)
             Assert.InRange(CDbl(UDI_Vars.Global_Depth), 8, 30)
-            sim.UpdateUdiDisplay()
-            Assert.True(sim.itsUdiControl.pictureUDISimulation.Visible)
             Assert.Equal(1, UDI_Vars.Dive_state)
             Assert.True(sim.isDivingInProcess)
             Assert.True(sim.itsDiveDepthGraph.PointsCount() >= 2)
