@@ -236,7 +236,6 @@ def_prob:
 	
 	
 	Public Sub Save_Dive()
-		Dim cns_out As Object = Nothing
 		Dim sn, d As String
 		Dim index As Short
 		
