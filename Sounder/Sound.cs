@@ -34,8 +34,8 @@ namespace Sounder
 
 		public static void Play(string wav)
 		{
-			// At most five sounds run at once: the check allows entry while the counter is 0
-			// through 3, so a fifth starts and a sixth is dropped.
+			// At most four sounds run at once: the check allows entry while the counter is 0
+			// through 3, so a fifth is dropped.
 			if (cnt_plays>3)
 				return;
 			Interlocked.Increment(ref cnt_plays);
