@@ -99,7 +99,7 @@ namespace DiveDepthGraph
 			Pen pen = new Pen(Color.Red);
 			Point xyi;
 			xyi = GetPoint(itsCursorPosition);
-			// Intentially local eillepse sizes 8x8. That sizes are not properties.
+			// Intentionally local ellipse size 8x8. These sizes are not properties.
 			g.DrawEllipse(pen,xyi.X-4,xyi.Y-4,8,8);
 		}
 		
