@@ -42,7 +42,7 @@ namespace TissuesSaturationGraph {
 		}
 
 		public void SetTissueSaturationPercentage(int tissue_idx, int saturation_percentage) {
-			if (tissue_idx < 0 || tissue_idx > (8))
+			if (tissue_idx < 0 || tissue_idx > 8)
 				return;
 			
 			arrSaturationPercentages[tissue_idx] = saturation_percentage;
