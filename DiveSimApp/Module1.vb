@@ -13,8 +13,7 @@ Module Module1
     Public Const FT_DEVICE_NOT_FOUND As Short = 2
     Public Const FT_DEVICE_NOT_OPENED As Short = 3
     ''' <summary>
-    ''' Receive_String and Receive_StringEx compare against the literal 4 and accept this status as
-    ''' a non-fatal read result.
+    ''' Receive_String and Receive_StringEx accept this status as a non-fatal read result.
     ''' </summary>
     Public Const FT_IO_ERROR As Short = 4
     Public Const FT_INSUFFICIENT_RESOURCES As Short = 5
@@ -67,7 +66,7 @@ Module Module1
     Public Const FT_EVENT_MODEM_STATUS As Short = 2
 #End Region
     Private Const WAIT_ABANDONED As Integer = &H80
-    Private Const WAIT_FAILD As Integer = -1
+    Private Const WAIT_FAILED As Integer = -1
     Private Const WAIT_OBJECT_0 As Integer = &H0
     Private Const WAIT_TIMEOUT As Integer = &H102
     Public Const FT_LIST_BY_NUMBER_ONLY As Integer = &H80000000
@@ -366,10 +365,7 @@ Module Module1
 
 
     Sub Send_StringEx(ByRef Str As String, ByRef Length As Integer)
-        Dim ReturnOfcaller As Boolean
-
-        ReturnOfcaller = Send_String(Str, Length)
-        If Not ReturnOfcaller Then
+        If Not Send_String(Str, Length) Then
             Throw New Exception_UdiConnectionFailed(Exception_UdiConnectionFailed.Reason.SEND_STRING_ERROR)
         End If
     End Sub
@@ -378,8 +374,8 @@ Module Module1
 
     ''' <summary>
     ''' Reads until Length characters have been gathered, a read returns zero bytes (timeout), or
-    ''' the driver reports a status other than 0 or 4. Each call to FT_Read asks for the full
-    ''' Length.
+    ''' the driver reports a status other than FT_OK or FT_IO_ERROR. Each call to FT_Read asks
+    ''' for the full Length.
     ''' </summary>
     Function Receive_String(ByRef Length As Integer) As String
         flTimedout = False : flFatalError = False
@@ -387,9 +383,9 @@ Module Module1
         Do
             lngBytesRead = 0
             ftStatus = FT_Read(lngHandle, strReadBuffer.Value, Length, lngBytesRead)
-            ' Status 4 (FT_IO_ERROR) keeps the loop going like FT_OK, but the check after the loop
+            ' FT_IO_ERROR keeps the loop going like FT_OK, but the check after the loop
             ' still returns an empty string if it was the last status.
-            If ftStatus = FT_OK Or ftStatus = 4 Then
+            If ftStatus = FT_OK Or ftStatus = FT_IO_ERROR Then
                 If lngBytesRead > 0 Then
                     strLoggerBuffer = strLoggerBuffer & Left(strReadBuffer.Value, lngBytesRead)
                     lngTotalBytesRead = lngTotalBytesRead + lngBytesRead
@@ -425,7 +421,7 @@ Module Module1
         Receive_StringEx = ""
         ftStatus = FT_Read(lngHandle, strReadBuffer.Value, Length, lngBytesRead)
 
-        If ftStatus = FT_OK Or ftStatus = 4 Then
+        If ftStatus = FT_OK Or ftStatus = FT_IO_ERROR Then
             If lngBytesRead > 0 Then
                 strLoggerBuffer = strLoggerBuffer & Left(strReadBuffer.Value, lngBytesRead)
                 lngTotalBytesRead = lngTotalBytesRead + lngBytesRead
@@ -738,9 +734,7 @@ Module Module1
     End Function
 
     Function WB(ByVal x As Byte) As Boolean
-        Dim MyByte As Byte
-        MyByte = x
-        Return myFT_Write_Byte(MyByte)
+        Return myFT_Write_Byte(x)
     End Function
 
     ''' <summary>
@@ -801,13 +795,12 @@ Module Module1
         myFT_Write_Byte(&H53)
 
 
-        Dim ToRead As Integer = 21
-        Dim BootString As String
-        BootString = Receive_String(ToRead)
+        Dim HwSnString As String
+        HwSnString = Receive_String(21)
 
         ClosePort()
 
-        HwSn = Mid(BootString, 1, 20)
+        HwSn = Mid(HwSnString, 1, 20)
         Return HwSn
 
     End Function
@@ -826,9 +819,7 @@ Module Module1
         myFT_Write_Byte(&H56)
 
 
-        Dim ToRead As Integer = 23
-
-        BootString = Receive_String(ToRead)
+        BootString = Receive_String(23)
         ClosePort()
         Return Mid(BootString, 1, 20)
 
@@ -840,16 +831,15 @@ Module Module1
     ''' </summary>
     Function Read_HW_Ver() As Boolean
         Dim TheHwVersion As String
-        Dim iadfaByte As Short
+        Dim HwVersionByte As Short
         SendChar_FT(255)
         myFT_Write_Byte(&H57)
-        Dim ToRead As Integer = 23
-        Dim BootVerString As String
-        BootVerString = Receive_String(ToRead)
-        TheHwVersion = Mid(BootVerString, 1, 22)
+        Dim HwVerString As String
+        HwVerString = Receive_String(23)
+        TheHwVersion = Mid(HwVerString, 1, 22)
         ' Fewer than 23 characters received means the version was not read.
-        If Len(BootVerString) < 23 Then Return False
-        iadfaByte = Asc(Mid(BootVerString, 23, 1))
+        If Len(HwVerString) < 23 Then Return False
+        HwVersionByte = Asc(Mid(HwVerString, 23, 1))
         Return True
     End Function
 
@@ -889,28 +879,24 @@ Module Module1
     Function SendBlock(ByVal x() As Byte) As Boolean
 
         Dim lngBytesWritten As Long
-        Dim Str As String
-        Dim TmpLen As Integer
         Dim MicroReplyString As String
-        Dim Iadfa As Boolean
+        Dim BlockAccepted As Boolean
 
-        Iadfa = True
+        BlockAccepted = True
         ftStatus = FT_Write_Bytes(lngHandle, x, 256, lngBytesWritten) 'First One Write Cycle   Ok
-        Str = "3"
-        TmpLen = 1
         ' The reply comes from Receive_StringEx, which adds to strLoggerBuffer, so the buffer is
         ' emptied first. It throws rather than returning False when nothing arrives within the
         ' read timeout.
         strLoggerBuffer = ""
-        MicroReplyString = Receive_StringEx(TmpLen)
+        MicroReplyString = Receive_StringEx(1)
 
-        If MicroReplyString = Str Then
-            Iadfa = True
+        If MicroReplyString = "3" Then
+            BlockAccepted = True
         Else
-            Iadfa = False
+            BlockAccepted = False
 
         End If
-        Return Iadfa
+        Return BlockAccepted
 
     End Function
 
@@ -925,9 +911,7 @@ Module Module1
         SendChar_FT(255)
         myFT_Write_Byte(&H52)
 
-        Dim ToRead As Integer = 21
-
-        Software_Version = Receive_String(ToRead)
+        Software_Version = Receive_String(21)
         ClosePort()
         Read_Software_Ver = Mid(Software_Version, 1, 20)
     End Function
