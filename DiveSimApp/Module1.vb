@@ -79,7 +79,7 @@ Module Module1
     ''' <summary>
     ''' Passed to FT_SetTimeouts as a read timeout in milliseconds, so reads give up after 1000 ms.
     ''' </summary>
-    Private Const INFINITE As Integer = 1000
+    Private Const DEFAULT_READ_TIMEOUT As Integer = 1000
 
     Public isPortOpened As Boolean = False
     Public isPortInitialized As Boolean = False
@@ -510,8 +510,8 @@ Module Module1
             Exit Function
         End If
 
-        ' Read timeout is INFINITE, which is 1000 ms here.
-        If FT_SetTimeouts(lngHandle, INFINITE, 0) <> FT_OK Then
+        ' Read timeout of 1000 ms.
+        If FT_SetTimeouts(lngHandle, DEFAULT_READ_TIMEOUT, 0) <> FT_OK Then
             InitialPort = False
             Exit Function
         End If
@@ -530,23 +530,23 @@ Module Module1
     End Function
 
     ''' <summary>
-    ''' Sets the read timeout to 2000 ms. TimeOut1ms sets it back to INFINITE (1000 ms).
+    ''' Sets the read timeout to 2000 ms. TimeOut1s sets it back to DEFAULT_READ_TIMEOUT (1000 ms).
     ''' </summary>
-    Function TimeOut2ms() As Boolean
+    Function TimeOut2s() As Boolean
 
         If FT_SetTimeouts(lngHandle, 2000, 0) <> FT_OK Then
-            TimeOut2ms = False
+            TimeOut2s = False
             Exit Function
         End If
-        TimeOut2ms = True
+        TimeOut2s = True
     End Function
-    Function TimeOut1ms() As Boolean
+    Function TimeOut1s() As Boolean
 
-        If FT_SetTimeouts(lngHandle, INFINITE, 0) <> FT_OK Then
-            TimeOut1ms = False
+        If FT_SetTimeouts(lngHandle, DEFAULT_READ_TIMEOUT, 0) <> FT_OK Then
+            TimeOut1s = False
             Exit Function
         End If
-        TimeOut1ms = True
+        TimeOut1s = True
     End Function
 
     ''' <summary>

@@ -215,8 +215,8 @@ Module Program
             UDI_Vars.DSP_CheckSum_reff += Data_array(44 + (256 * UDI_Vars.Micro_pages + i))
         Next
 
-        'New Step1 : Configure timeOut to 2ms
-        TimeOut2ms()
+        'New Step1 : Configure timeOut to 2 s
+        TimeOut2s()
 
         'New Steps14,15,16 data
         doDSP(programmerForm, Data_array)
@@ -228,9 +228,9 @@ Module Program
         wait(1000)
         Send_Micro_SW_Ver()
 
-        'New Step 25: configure timeOut to 1ms
+        'New Step 25: configure timeOut to 1 s
         wait(1000)
-        TimeOut1ms()
+        TimeOut1s()
 
         'END OK programing mode 
     End Sub

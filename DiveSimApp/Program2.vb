@@ -251,7 +251,7 @@ Module Program2
             UDI_Vars.DSP_CheckSum_reff = UDI_Vars.DSP_CheckSum_reff + CInt(data_array(44 + (256 * UDI_Vars.Micro_pages + i)))
         Next
 
-        TimeOut2ms()
+        TimeOut2s()
 
         ' The DSP image is programmed first even though it follows the micro image in the file. A
         ' DSP checksum failure throws before the micro is touched.
@@ -262,7 +262,7 @@ Module Program2
         '-------------------------------------------------------------------------------------
 
         Pause(1000)
-        TimeOut1ms()
+        TimeOut1s()
 
     End Sub
 #End Region
