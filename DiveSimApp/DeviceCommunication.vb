@@ -24,18 +24,14 @@ Module DeviceCommunication
         Dim reply As String
 
         OpenPort()
-        Dim char_u As Int16 = &HFF
-        SendChar_FT(char_u)
-        Dim str_com As String = "T"
-        Dim leng As Integer = 1
-        Send_String(str_com, leng)
-        leng = 1
-        reply = Receive_String(leng)
+        SendChar_FT(HeaderCmd)
+        Send_String(Test_Port_in_cmd, 1)
+        reply = Receive_String(1)
         ClosePort()
 
         ' Only the first character counts. An empty reply gives "" and so False.
         reply = Mid$(reply, 1, 1)
-        If ("U" = reply) Then
+        If (Test_Port_out_cmd = reply) Then
             result = True
         Else
             result = False

@@ -414,8 +414,8 @@ Public Class DiveSimulatorWindow
                     UDI_Vars.Speed_tmp = Int(-dFactor / 60 * 256) + 1024
 
                     OpenPort()
-                    SendChar_FT(255)
-                    SendChar_FT(249)
+                    SendChar_FT(HeaderCmd)
+                    SendChar_FT(Receive_Depth_cmd)
                     SendWord_FT(UDI_Vars.Speed_tmp)
                     ClosePort()
                 End If
@@ -805,8 +805,8 @@ Public Class DiveSimulatorWindow
                 UDI_Vars.Speed_tmp = Int(-dFactor / 60 * 256) + 1024
 
                 OpenPort()
-                SendChar_FT(255)
-                SendChar_FT(249)
+                SendChar_FT(HeaderCmd)
+                SendChar_FT(Receive_Depth_cmd)
                 SendWord_FT(UDI_Vars.Speed_tmp)
                 ClosePort()
             End If
@@ -831,8 +831,8 @@ Public Class DiveSimulatorWindow
                 UDI_Vars.Speed_tmp = 1024
 
                 OpenPort()
-                SendChar_FT(255)
-                SendChar_FT(249)
+                SendChar_FT(HeaderCmd)
+                SendChar_FT(Receive_Depth_cmd)
                 SendWord_FT(UDI_Vars.Speed_tmp)
                 ClosePort()
             End If
@@ -898,8 +898,8 @@ Public Class DiveSimulatorWindow
         ' device mode. Mode becomes 0 only near the end of this method.
         If UDI_Vars.Mode = 1 Then 'udi simulator
             OpenPort()
-            SendChar_FT(255)
-            SendChar_FT(222)
+            SendChar_FT(HeaderCmd)
+            SendChar_FT(Enter_Normal_Mode_cmd)
             ClosePort()
         End If
 
@@ -996,8 +996,8 @@ Public Class DiveSimulatorWindow
         ' from a 20-character reply, as the two characters starting at position 10.
         If RunAsSimulator_cmd.Checked = True Then
             OpenPort()
-            SendChar_FT(255)
-            SendChar_FT(221)
+            SendChar_FT(HeaderCmd)
+            SendChar_FT(Enter_Sim_Mode_cmd)
             ClosePort()
 
             tmrTime.Interval = 3000

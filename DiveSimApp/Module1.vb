@@ -591,8 +591,8 @@ Module Module1
         ' pending it waits for the read timeout.
         Dim SnFound As String = Receive_String(21)
 
-        SendChar_FT(255)
-        myFT_Write_Byte(&HF2)                       'Ask for SN (OEM)
+        SendChar_FT(HeaderCmd)
+        myFT_Write_Byte(Read_SN_cmd)                'Ask for SN (OEM)
         Dim SigLength As Byte
         myFT_Read_Byte(SigLength)
 
@@ -601,8 +601,8 @@ Module Module1
 
 
         If Len(SnFound) < 20 Then
-            SendChar_FT(255)
-            myFT_Write_Byte(&H3A)                   ' ':'  or CHR
+            SendChar_FT(HeaderCmd)
+            myFT_Write_Byte(ReadSNCmd)
             SnFound = Receive_String(21)
             SerialNumber = Mid(SnFound, 1, 20)
         End If
@@ -636,7 +636,7 @@ Module Module1
         Dim SerialNumber As String
         Dim SnFound As String
         OpenPort()
-        myFT_Write_Byte(&H3A)  ' ':'  or CHR
+        myFT_Write_Byte(ReadSNCmd)
         Dim BytesReceived() As Byte = myFT_Read_Bytes(16 + 9)
         ' Mid below counts characters, not bytes, so the positions hold only while every received
         ' byte decodes to one character. The array has 26 elements, so a trailing zero byte is
@@ -764,8 +764,8 @@ Module Module1
         ' Chr(14) and Chr(5).
         HWsn = Mid(HWsn, 1, 15) + Chr(Hr) + Chr(Min) + Chr(Month) + Chr(Day) + Chr(Yr)
         OpenPort()
-        UpdateRTC = SendChar_FT(255)
-        UpdateRTC = SendChar_FT(&H51) And UpdateRTC  'Write Mode '
+        UpdateRTC = SendChar_FT(HeaderCmd)
+        UpdateRTC = SendChar_FT(Enter_PCB_SN_cmd) And UpdateRTC  'Write Mode '
 
         ' The record is sent only after both prefix bytes have been sent, whatever their echoes;
         ' True only when both echoes and the write succeed.
@@ -779,8 +779,8 @@ Module Module1
     Function Activate_Software() As Boolean
 
 
-        SendChar_FT(255)
-        SendChar_FT(&H31)  '1 In ASCII
+        SendChar_FT(HeaderCmd)
+        SendChar_FT(Activate_UDI_cmd)
 
     End Function
     ''' <summary>
@@ -791,8 +791,8 @@ Module Module1
         Dim HwSn As String
         OpenPort()
 
-        SendChar_FT(255)
-        myFT_Write_Byte(&H53)
+        SendChar_FT(HeaderCmd)
+        myFT_Write_Byte(Read_PCB_SN_cmd)
 
 
         Dim HwSnString As String
@@ -815,8 +815,8 @@ Module Module1
         'Read Boot Version
 
 
-        SendChar_FT(255)
-        myFT_Write_Byte(&H56)
+        SendChar_FT(HeaderCmd)
+        myFT_Write_Byte(Read_Boot_Ver_cmd)
 
 
         BootString = Receive_String(23)
@@ -832,8 +832,8 @@ Module Module1
     Function Read_HW_Ver() As Boolean
         Dim TheHwVersion As String
         Dim HwVersionByte As Short
-        SendChar_FT(255)
-        myFT_Write_Byte(&H57)
+        SendChar_FT(HeaderCmd)
+        myFT_Write_Byte(Read_HW_Ver_cmd)
         Dim HwVerString As String
         HwVerString = Receive_String(23)
         TheHwVersion = Mid(HwVerString, 1, 22)
@@ -862,8 +862,8 @@ Module Module1
         End If
 
         OpenPort()
-        SendChar_FT(255)
-        SendChar_FT(&H50)  'Write Mode '
+        SendChar_FT(HeaderCmd)
+        SendChar_FT(Enter_Micro_SW_Ver_cmd)  'Write Mode '
 
         Send_String(Str, 20)
 
@@ -908,8 +908,8 @@ Module Module1
         Dim Software_Version As String
 
         OpenPort()
-        SendChar_FT(255)
-        myFT_Write_Byte(&H52)
+        SendChar_FT(HeaderCmd)
+        myFT_Write_Byte(Read_Micro_SW_Ver_cmd)
 
         Software_Version = Receive_String(21)
         ClosePort()

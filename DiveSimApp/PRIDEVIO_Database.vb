@@ -425,8 +425,8 @@ def_prob:
 	Public Sub Erase_External_Flash_cmd()
 		OpenPort()
 		' Sends 0xFF, then command byte 206; no reply is read.
-		SendChar_FT(&HFF)
-		SendChar_FT(206) 'erase external flash
+		SendChar_FT(HeaderCmd)
+		SendChar_FT(Erase_LogMEM_cmd) 'erase external flash
 		ClosePort()
 	End Sub
 End Module

@@ -169,9 +169,9 @@ Module Program
 
     Private Sub Jump_To_Bootloader_Click()
         OpenPort()
-        SendChar_FT(&HFFs)
+        SendChar_FT(HeaderCmd)
         wait(50)
-        myFT_Write_Byte(&H59)
+        myFT_Write_Byte(Jump_To_Bootloader_cmd)
         wait(50)
         ClosePort()
     End Sub
@@ -248,8 +248,8 @@ Module Program
         OpenPort() 'Step4: Start programming UDI (micro + DSP code)
 
         ' Every command is the byte &HFF followed by a command code.
-        SendChar_FT(&HFFs) 'Send Reset Command
-        SendChar_FT(50)
+        SendChar_FT(HeaderCmd) 'Send Reset Command
+        SendChar_FT(StartOfSessionCmd)
         j = 44
 
         For i = 1 To UDI_Vars.Micro_pages 'Step5: In a FOR loop do steps a,b,c until all pages are programmed
@@ -257,30 +257,30 @@ Module Program
             ' the UI thread.
             dEv()
 
-            SendChar_FT(&HFFs)
-            SendChar_FT(51) 'Step5.a: Send Set Address
+            SendChar_FT(HeaderCmd)
+            SendChar_FT(FillPageCmd) 'Step5.a: Send Set Address
             For k = 1 To 256
                 block(k - 1) = Data_array(j)
                 j = j + 1
             Next
             SendBlock(block) 'Step5.b: Send_Block
 
-            SendChar_FT(&HFFs)
-            SendChar_FT(53) 'Send_Program
+            SendChar_FT(HeaderCmd)
+            SendChar_FT(WriteEnableCmd) 'Send_Program
             UDI_Vars.Progrss_counter = UDI_Vars.Progrss_counter + 1
             If Not IsNothing(programmerForm) Then
                 programmerForm.ProgressBar_PerformStep()
             End If
         Next
 
-        SendChar_FT(&HFFs) 'Step6 Send Read UI-Mem Command
-        SendChar_FT(54)
+        SendChar_FT(HeaderCmd) 'Step6 Send Read UI-Mem Command
+        SendChar_FT(Micro_end_update_cmd)
 
         wait(1000)
 
         'Step6.a: Read UIMEM
-        SendChar_FT(&HFFs)
-        myFT_Write_Byte(56)
+        SendChar_FT(HeaderCmd)
+        myFT_Write_Byte(CheckSumCmd)
         Dim myANSW() As Byte = myFT_Read_Bytes(5)
         ClosePort()
 
@@ -308,8 +308,8 @@ Module Program
 
         'BSL
         OpenPort()
-        SendChar_FT(&HFFs) 'Send Reset Command
-        myFT_Write_Byte(66)
+        SendChar_FT(HeaderCmd) 'Send Reset Command
+        myFT_Write_Byte(DSP_Erase_cmd)
         Dim bootAnswer As String = ""
 
         'repeat reading until you receive something, 10 times at most
@@ -324,8 +324,8 @@ Module Program
             Throw New Exception_UdiConnectionFailed(Exception_UdiConnectionFailed.Reason.READ_TIMEOUT)
         End If
 
-        SendChar_FT(&HFFs)
-        SendChar_FT(50)
+        SendChar_FT(HeaderCmd)
+        SendChar_FT(StartOfSessionCmd)
 
         'New Step16 do it in the end of the thread:
         wait(1000)
@@ -336,8 +336,8 @@ Module Program
         ' the header.
         For i = 1 To UDI_Vars.DSP_pages
             dEv()
-            SendChar_FT(&HFFs)
-            SendChar_FT(51) 'Step14.a: Send Set Address
+            SendChar_FT(HeaderCmd)
+            SendChar_FT(FillPageCmd) 'Step14.a: Send Set Address
 
             wait(10)
 
@@ -348,8 +348,8 @@ Module Program
             SendBlock(block) 'Step14.b: Send_Block
 
             wait(20)
-            SendChar_FT(&HFFs)
-            SendChar_FT(69) 'Step14.c Send_Program
+            SendChar_FT(HeaderCmd)
+            SendChar_FT(DSP_Write_page_cmd) 'Step14.c Send_Program
             wait(10)
             UDI_Vars.Progrss_counter = UDI_Vars.Progrss_counter + 1
             'Update UI
@@ -358,13 +358,13 @@ Module Program
             End If
         Next
 
-        SendChar_FT(&HFFs) 'Step15: Send Read UI-Mem Command
-        SendChar_FT(70)
+        SendChar_FT(HeaderCmd) 'Step15: Send Read UI-Mem Command
+        SendChar_FT(DSP_end_update_cmd)
         wait(1000)
 
         'New Step15.a Read UIMEM
-        SendChar_FT(&HFFs)
-        myFT_Write_Byte(72)
+        SendChar_FT(HeaderCmd)
+        myFT_Write_Byte(DSP_CheckSum_cmd)
         Dim myANSW() As Byte = myFT_Read_Bytes(5)
         ClosePort()
         k = myANSW(3)

@@ -193,10 +193,9 @@ Module Program2
 
     Private Sub Jump_To_Bootloader_Click()
         OpenPort()
-        Dim char_u As Int16 = &HFF
-        SendChar_FT(char_u)                                                                 ' print an indication
+        SendChar_FT(HeaderCmd)                                                              ' print an indication
         Pause(50)
-        myFT_Write_Byte(&H59)                                                               ' for YET
+        myFT_Write_Byte(Jump_To_Bootloader_cmd)
         Pause(50)
         ClosePort()
     End Sub
@@ -300,20 +299,15 @@ Module Program2
 
         OpenPort()
         'form is QUIET!
-        Dim char_u As Int16 = &HFF
-        SendChar_FT(char_u)
+        SendChar_FT(HeaderCmd)
         'begin send specific micro programming pages
-        char_u = &H32
-
-        SendChar_FT(char_u)
+        SendChar_FT(StartOfSessionCmd)
         ' The micro image starts right after the 44-byte header.
         data_index_counter = 44
         For PageCounter = 1 To UDI_Vars.Micro_pages
             ProcessEvents()
-            char_u = &HFF
-            SendChar_FT(char_u)                  ' print an indication
-            char_u = &H33
-            SendChar_FT(char_u)
+            SendChar_FT(HeaderCmd)                  ' print an indication
+            SendChar_FT(FillPageCmd)
 
             ' send page
             For i = 1 To 256
@@ -321,10 +315,8 @@ Module Program2
                 data_index_counter = data_index_counter + 1
             Next
             SendBlock(Send_buffer)
-            char_u = &HFF
-            SendChar_FT(char_u)                  ' print an indication
-            char_u = &H35
-            SendChar_FT(char_u)                 'finish sending the current page
+            SendChar_FT(HeaderCmd)                  ' print an indication
+            SendChar_FT(WriteEnableCmd)                 'finish sending the current page
 
             UDI_Vars.Progrss_counter = UDI_Vars.Progrss_counter + 1
             If Not IsNothing(progressBar) Then
@@ -336,19 +328,16 @@ Module Program2
             End If
         Next PageCounter
 
-        char_u = &HFF
-        SendChar_FT(char_u)                 ' print an indication
-        char_u = &H36
-        SendChar_FT(char_u)                 'let Pic Program ...and go program
+        SendChar_FT(HeaderCmd)                 ' print an indication
+        SendChar_FT(Micro_end_update_cmd)                 'let Pic Program ...and go program
 
         ' wait for some time //
         Pause(1000)
         ' end of specific -------------
 
         ' read check from screen --------------
-        char_u = &HFF
-        SendChar_FT(char_u)                 ' print an indication
-        myFT_Write_Byte(&H38)               ' print Char   ....... for micro checksum
+        SendChar_FT(HeaderCmd)                 ' print an indication
+        myFT_Write_Byte(CheckSumCmd)               ' print Char   ....... for micro checksum
         ' Bytes 0–3 are the checksum, big-endian. E.g. 00 01 02 03 gives 66051. A reply shorter
         ' than 4 bytes throws. A first byte of 0x80 or more overflows Int32 and throws.
         output_byte_str = myFT_Read_Bytes(5)
@@ -389,9 +378,8 @@ Module Program2
         '////////////////////////////////////////////////////////////////
         OpenPort()
 
-        Dim char_u As Int16 = &HFF
-        SendChar_FT(char_u)         ' print an indication
-        myFT_Write_Byte(&H42)       ' for Bold
+        SendChar_FT(HeaderCmd)         ' print an indication
+        myFT_Write_Byte(DSP_Erase_cmd)
         '////////////////////////////////////////////////////////////////
         input_string = ""
         ' Loops until a character arrives, 10 times at most.
@@ -406,20 +394,16 @@ Module Program2
             Throw New Exception_UdiConnectionFailed(Exception_UdiConnectionFailed.Reason.READ_TIMEOUT)
         End If
 
-        char_u = &HFF
-        SendChar_FT(char_u)                                                              ' print an indication
-        char_u = &H32
-        SendChar_FT(char_u)                                                              ' and send the begin DSP program char
+        SendChar_FT(HeaderCmd)                                                              ' print an indication
+        SendChar_FT(StartOfSessionCmd)                                                              ' and send the begin DSP program char
         Pause(1000)
 
         ' begin send specific DSP programming pages
         data_index_counter = 44 + 256 * UDI_Vars.Micro_pages
         For PageCounter = 1 To UDI_Vars.DSP_pages
             ProcessEvents()
-            char_u = &HFF
-            SendChar_FT(char_u)                                                ' print an indication
-            char_u = &H33
-            SendChar_FT(char_u)
+            SendChar_FT(HeaderCmd)                                                ' print an indication
+            SendChar_FT(FillPageCmd)
 
             Pause(10)
 
@@ -434,10 +418,8 @@ Module Program2
             Pause(20)
 
             'finish sending the current page
-            char_u = &HFF
-            SendChar_FT(char_u)
-            char_u = &H45
-            SendChar_FT(char_u)
+            SendChar_FT(HeaderCmd)
+            SendChar_FT(DSP_Write_page_cmd)
 
             Pause(10)
 
@@ -453,18 +435,15 @@ Module Program2
 
         Next PageCounter
 
-        char_u = &HFF
-        SendChar_FT(char_u)                 '' print an indication
-        char_u = &H46
-        SendChar_FT(char_u)                 ''let Pic Program ...and go program
+        SendChar_FT(HeaderCmd)                 '' print an indication
+        SendChar_FT(DSP_end_update_cmd)                 ''let Pic Program ...and go program
 
         Pause(1000)
         ' end of specific -------------
 
         ' read check from screen --------------
-        char_u = &HFF
-        SendChar_FT(char_u)                 ' print an indication 
-        myFT_Write_Byte(&H48)               ' print Char   ....... for DSP checksum          
+        SendChar_FT(HeaderCmd)                 ' print an indication 
+        myFT_Write_Byte(DSP_CheckSum_cmd)               ' print Char   ....... for DSP checksum          
         output_byte_str = myFT_Read_Bytes(5)
 
 

@@ -730,12 +730,10 @@ Module RGBM_PRIDEVIO
 
     OpenPort()
     
-    Dim tmpChar As Short = &HFF
-    SendChar_FT(tmpChar)
+    SendChar_FT(HeaderCmd)
     cnt = 0
     For m = 1 To 4
-      tmpChar = &HCD
-      SendChar_FT(tmpChar)
+      SendChar_FT(Read_Header_Log_cmd)
       tmp = myFT_Read_Bytes(128 + 72)
       ' Each reply must hold at least 200 bytes or this loop throws.
       For i = 0 To 199
@@ -762,23 +760,17 @@ Module RGBM_PRIDEVIO
     OpenPort()
 
     Dim lastDiveString As String
-    Dim tmpChar As Short = &HFF
-    SendChar_FT(tmpChar)
-    tmpChar = &HCC
-    SendChar_FT(tmpChar)
+    SendChar_FT(HeaderCmd)
+    SendChar_FT(Set_Read_Sector_cmd)
     SendChar_FT(Sector_index)
-    tmpChar = &HFF
-    SendChar_FT(tmpChar)
-    tmpChar = &HCB
-    SendChar_FT(tmpChar)
+    SendChar_FT(HeaderCmd)
+    SendChar_FT(Set_Read_Address_cmd)
     SendChar_FT(Dive_index_At_Sector)
-    tmpChar = &HFF
-    SendChar_FT(tmpChar)
+    SendChar_FT(HeaderCmd)
 
     cnt = 0
     For m = 1 To 10
-      tmpChar = &HCA
-      SendChar_FT(tmpChar)
+      SendChar_FT(Read_Dive_DataLog_cmd)
       tmp = myFT_Read_Bytes(125 * 2)
       For i = 0 To 249
         LastDive(cnt) = tmp(i)
@@ -932,9 +924,8 @@ Module RGBM_PRIDEVIO
 
     OpenPort()
 
-    Dim tmpChar As Short = &HFF
-    SendChar_FT(tmpChar)
-    myFT_Write_Byte(&HFA)
+    SendChar_FT(HeaderCmd)
+    myFT_Write_Byte(RadParametersCmd)
     Buffer = myFT_Read_Bytes(85)
 
     ClosePort()
@@ -1065,8 +1056,7 @@ Module RGBM_PRIDEVIO
 
     OpenPort()
 
-    Dim tmpChar As Short = &HFF
-    SendChar_FT(tmpChar)
+    SendChar_FT(HeaderCmd)
     myFT_Write_Byte(Read_Dive_Settings_cmd)
     ' fO2 %, altitude index, conservatism level and the dive control register, a byte each.
     Buffer = myFT_Read_Bytes(4)
@@ -1091,10 +1081,9 @@ Module RGBM_PRIDEVIO
 
     OpenPort()
 
-    Dim tmpChar As Short = &HFF
-    SendChar_FT(tmpChar)
+    SendChar_FT(HeaderCmd)
 
-    myFT_Write_Byte(&HFE)
+    myFT_Write_Byte(Read_UDI_State_cmd)
     Dim Buffer As Byte() = myFT_Read_Bytes(2)
 
     ClosePort()

@@ -63,7 +63,7 @@ Public Class UdiComm
         OpenPort()
         Dim TestData As String
         Dim Data As Byte()
-        SendChar_FT(&HFF)
+        SendChar_FT(HeaderCmd)
         myFT_Write_Byte(cmd)
         Data = myFT_Read_Bytes(&H3)
         itemCount = Data(1)
@@ -114,7 +114,7 @@ Public Class UdiComm
     Function SetTableIndex(ByVal Net As Byte) As Boolean
 
         OpenPort()
-        SendChar_FT(&HFF)
+        SendChar_FT(HeaderCmd)
         SendChar_FT(&HEF)
         ' Net 1 selects table 0; any other value selects table 2.
         If Net = 1 Then
@@ -128,7 +128,7 @@ Public Class UdiComm
     Function SendGroupToUDI(ByVal cmd As Byte, ByVal length As Byte, ByVal numberOfItems As Byte, ByVal allStrings As String) As String
 
         OpenPort()
-        SendChar_FT(&HFF) 'Begin packet character
+        SendChar_FT(HeaderCmd) 'Begin packet character
         SendChar_FT(cmd)
         SendChar_FT(numberOfItems) 'This is the first data bit; number to write
         Dim i As Integer
@@ -206,7 +206,7 @@ Public Class UdiComm
     Function Read_Software_Ver() As String
 
         OpenPort()
-        SendChar_FT(&HFF) 'Begin packet character
+        SendChar_FT(HeaderCmd) 'Begin packet character
         myFT_Write_Byte(Asc("R"))
         Read_Software_Ver = Receive_String(&H1 + 20)
         ClosePort()

@@ -300,12 +300,12 @@ works:
 
         OpenPort()
 
-        SendChar_FT(&HFF)
-        myFT_Write_Byte(&HBD)
+        SendChar_FT(HeaderCmd)
+        myFT_Write_Byte(Table_A_to_PC_first_half_cmd)
         bytes = myFT_Read_Bytes(203)
 
-        SendChar_FT(&HFF)
-        myFT_Write_Byte(&HBC)
+        SendChar_FT(HeaderCmd)
+        myFT_Write_Byte(Table_A_to_PC_second_half_cmd)
         temp = myFT_Read_Bytes(101)
 
         ClosePort()
@@ -350,7 +350,7 @@ works:
         ' Each field is padded or cut to 20 characters after the FF EE command, so 13 fields
         ' always send 260 characters.
         OpenPort()
-        SendChar_FT(&HFF)
+        SendChar_FT(HeaderCmd)
         SendChar_FT(&HEE)
 
         Try

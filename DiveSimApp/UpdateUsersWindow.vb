@@ -332,8 +332,8 @@ L0:
 
 
         OpenPort()
-        SendChar_FT(CShort(255))
-        myFT_Write_Byte(&HED)
+        SendChar_FT(HeaderCmd)
+        myFT_Write_Byte(Table_B_to_PC)
         ' The port is closed before the reply is parsed.
         Dim buffer() As Byte = myFT_Read_Bytes(170)
 
@@ -371,8 +371,8 @@ L0:
 
     Private Function SendGroupToUDI() As Boolean
         OpenPort()
-        SendChar_FT(CShort(255))
-        SendChar_FT(CShort(236))
+        SendChar_FT(HeaderCmd)
+        SendChar_FT(236)
         Try
             SendTextToUDI(1, lblEntry1.Text, 10)
             SendTextToUDI(2, lblEntry2.Text, 10)

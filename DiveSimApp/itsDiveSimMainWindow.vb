@@ -96,16 +96,12 @@ Public Class itsDiveSimMainWindow
 
     'Handle when mouse click(show the update udi window).
     Private Sub btnUpdateYourUDI_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUpdateYourUDI.Click
-        Dim d As Short
-
         ' Mode 1 only: opens the port, sends 255 then 222, and closes it. This runs before the
         ' dive and active-screen guard, so it is sent even when the click is otherwise ignored.
         If UDI_Vars.Mode = 1 Then
             OpenPort()
-            d = 255
-            SendChar_FT(d)
-            d = 222
-            SendChar_FT(d)
+            SendChar_FT(HeaderCmd)
+            SendChar_FT(Enter_Normal_Mode_cmd)
             ClosePort()
         End If
 
@@ -146,7 +142,6 @@ Public Class itsDiveSimMainWindow
     'Click the button of "Manage your UDI", activate the window of manage udi log, handle when the mouse clicks.
     Private Sub btnManageUDI_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnManageUDI.Click
         Dim call_send As Boolean
-        Dim d As Short
         Dim udiOrBoat As String
 
         udiOrBoat = lblUdiSn.Text
@@ -163,10 +158,8 @@ Public Class itsDiveSimMainWindow
 
         If UDI_Vars.Mode = 1 Then
             OpenPort()
-            d = 255
-            SendChar_FT(d)
-            d = 222
-            SendChar_FT(d)
+            SendChar_FT(HeaderCmd)
+            SendChar_FT(Enter_Normal_Mode_cmd)
             ClosePort()
         End If
 
@@ -224,8 +217,6 @@ Public Class itsDiveSimMainWindow
 
     'Click the "Dive database" button and show the window of dive database.
     Private Sub btnDatabase_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDatabase.Click
-        Dim d As Short
-
         If itsDiveSimulatorWindow.isDivingInProcess = False AndAlso Not activeWindow = 2 Then
             activeWindow = 2
 
@@ -237,10 +228,8 @@ Public Class itsDiveSimMainWindow
 
             If UDI_Vars.Mode = 1 Then
                 OpenPort()
-                d = 255
-                SendChar_FT(d)
-                d = 222
-                SendChar_FT(d)
+                SendChar_FT(HeaderCmd)
+                SendChar_FT(Enter_Normal_Mode_cmd)
 
                 ClosePort()
             End If
