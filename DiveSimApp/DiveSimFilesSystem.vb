@@ -115,7 +115,7 @@ Namespace Global.DiveSimFilesSystem
         ''' <summary>
         ''' Minutes as hh:mm, e.g. 94 gives "01:34".
         ''' </summary>
-        Public Shared Function GetTimeStaring(ByVal minutes As Integer) As String
+        Public Shared Function GetTimeString(ByVal minutes As Integer) As String
             Return Format(minutes \ 60, "00") & ":" & Format(minutes Mod 60, "00")
         End Function
 

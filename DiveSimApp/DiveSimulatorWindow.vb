@@ -74,9 +74,9 @@ Public Class DiveSimulatorWindow
 
     Private Sub runPcSimulator()
         ' Runs on every tick, paused or not.
-        UDI_Vars.Secound_cnt = UDI_Vars.Secound_cnt + 1
-        If UDI_Vars.Secound_cnt > 59 Then
-            UDI_Vars.Secound_cnt = 0
+        UDI_Vars.Second_cnt = UDI_Vars.Second_cnt + 1
+        If UDI_Vars.Second_cnt > 59 Then
+            UDI_Vars.Second_cnt = 0
             UDI_Vars.Minutes_cnt = UDI_Vars.Minutes_cnt + 1
         End If
         If pause = False Then
@@ -96,7 +96,7 @@ Public Class DiveSimulatorWindow
             If UDI_Vars.Dive_state = 1 Then
                 curTime = curTime + 1
             End If
-            ' Each tick counts as one simulated second (Secound_cnt carries into Minutes_cnt after
+            ' Each tick counts as one simulated second (Second_cnt carries into Minutes_cnt after
             ' 59), so dFactor is a vertical speed per simulated minute. For example, dFactor = -10
             ' adds -0.167 per tick and descends 10 m in 60 ticks. curDepth is negative below the
             ' surface, and the clamp keeps it from rising above 0.
@@ -189,7 +189,7 @@ Public Class DiveSimulatorWindow
                 If UDI_Vars.Recommended_Stop_state_del <> 1 Then ' if first minute of stop after diving - make sound and display stop layout
                     Sounds.SoundCaution()
                     If Int(UDI_Vars.Recommended_stop) = 3 Then
-                        UDI_Vars.Safty_Stop_state = 1 ' safe stop active
+                        UDI_Vars.Safety_Stop_state = 1 ' safe stop active
                         cmdStopPlay.Image = imagesBtnPause.Images(1) ' trigger stop sign 
                         ShowStopExplain(True, "Safety stop starts!!!")
                     Else
@@ -209,7 +209,7 @@ Public Class DiveSimulatorWindow
                     UDI_Vars.Arrows_state = 3 ' down arrow
                 End If
             Else
-                UDI_Vars.Safty_Stop_state = 0 ' no stop
+                UDI_Vars.Safety_Stop_state = 0 ' no stop
                 UDI_Vars.Deep_Stop_state = 0 ' no stop
             End If ' simulate recommended stop
             ' Falling edge: the recommended stop has just ended.
@@ -440,7 +440,7 @@ Public Class DiveSimulatorWindow
         ReadParameters(Me)
 
         UDI_Vars.Arrows_state = 0
-        UDI_Vars.Safty_Stop_state = 0
+        UDI_Vars.Safety_Stop_state = 0
         UDI_Vars.Ascent_violation_state = False
         UDI_Vars.Deep_Stop_state = 0
         UDI_Vars.Deco_Stop_state = 0
@@ -478,7 +478,7 @@ Public Class DiveSimulatorWindow
 
         Else
             'Arrows indications
-            UDI_Vars.Safty_Stop_state = 0
+            UDI_Vars.Safety_Stop_state = 0
             UDI_Vars.Deep_Stop_state = 0
             UDI_Vars.Arrows_state = 0
             UDI_Vars.Deco_Stop_state = 0
@@ -499,7 +499,7 @@ Public Class DiveSimulatorWindow
                     UDI_Vars.No_Deco_state = 1
                     UDI_Vars.DecoStop_start = 0
                     If UDI_Vars.UDI_Recommended_stop = 3 Then
-                        UDI_Vars.Safty_Stop_state = 1
+                        UDI_Vars.Safety_Stop_state = 1
                     Else
                         UDI_Vars.Deep_Stop_state = 1
                     End If
@@ -509,7 +509,7 @@ Public Class DiveSimulatorWindow
 
             Else
                 UDI_Vars.Deep_Stop_state = 0
-                UDI_Vars.Safty_Stop_state = 0
+                UDI_Vars.Safety_Stop_state = 0
                 UDI_Vars.No_Deco_state = 1
                 ' The stop is flagged only while the current depth is more than 3 shallower than
                 ' the recommended stop depth.
@@ -517,7 +517,7 @@ Public Class DiveSimulatorWindow
                     If (UDI_Vars.UDI_Recommended_stop > 3) Then
                         UDI_Vars.Deep_Stop_state = 1
                     ElseIf UDI_Vars.UDI_Recommended_stop = 3 Then
-                        UDI_Vars.Safty_Stop_state = 1
+                        UDI_Vars.Safety_Stop_state = 1
                     End If
                 End If
                 UDI_Vars.Global_Safety_Stop_Time = UDI_Vars.UDI_Recommended_stop_time
@@ -614,16 +614,16 @@ Public Class DiveSimulatorWindow
     Public Sub Log_Update_vars()
         'Init Arrow flags
         UDI_Vars.Arrows_state = 0
-        UDI_Vars.Safty_Stop_state = 0
+        UDI_Vars.Safety_Stop_state = 0
         UDI_Vars.Ascent_violation_state = False
         UDI_Vars.Deep_Stop_state = 0
         UDI_Vars.Deco_Stop_state = 0
 
         'Check in gauge mode flag from log
         If (UDI_Vars.Log_Eta And &H40) <> 0 Then
-            MaskSurf4GageMode(True)
+            MaskSurfaceForGaugeMode(True)
         Else
-            MaskSurf4GageMode(False)
+            MaskSurfaceForGaugeMode(False)
         End If
         'Show Dive number
         UDI_Vars.Global_DiveIndex = UDI_Vars.Log_Dive_number
@@ -716,7 +716,7 @@ Public Class DiveSimulatorWindow
             'asending arrows indivcations
             UDI_Vars.Global_Ascent = 0
             'Surface stop
-            UDI_Vars.Safty_Stop_state = 0
+            UDI_Vars.Safety_Stop_state = 0
             UDI_Vars.Arrows_state = 0
             UDI_Vars.Deco_Stop_state = 0
         Else
@@ -732,7 +732,7 @@ Public Class DiveSimulatorWindow
                 End If
             Else
                 ' alarm off
-                UDI_Vars.Safty_Stop_state = 0
+                UDI_Vars.Safety_Stop_state = 0
                 UDI_Vars.Deep_Stop_state = 0
                 UDI_Vars.Arrows_state = 0
                 UDI_Vars.Deco_Stop_state = 0
@@ -742,7 +742,7 @@ Public Class DiveSimulatorWindow
                 If UDI_Vars.Mem_Recommended_stop_state(UDI_Vars.Log_Dive_Pointer) = 1 And Not UDI_Vars.Fatal_Error_State Then
                     If (UDI_Vars.Mem_Recommended_stop(UDI_Vars.Log_Dive_Pointer) + 3) > -UDI_Vars.Mem_Depth(UDI_Vars.Log_Dive_Pointer) Then
                         If UDI_Vars.Mem_Recommended_stop(UDI_Vars.Log_Dive_Pointer) = 3 Then
-                            UDI_Vars.Safty_Stop_state = 1
+                            UDI_Vars.Safety_Stop_state = 1
                         Else
                             UDI_Vars.Deep_Stop_state = 1
                         End If
@@ -927,7 +927,7 @@ Public Class DiveSimulatorWindow
         lblTime2.Text = Int(itsDiveDepthGraph.FixedPoints / 2)
         lblTime3.Text = Int(itsDiveDepthGraph.FixedPoints / 1)
 
-        CleanCorsor()
+        CleanCursor()
         ' Setting sclEAN, Conserv_level and Altitude_Combo raises their change handlers, which run
         ' User_Initial_exe. The explicit POx2 lines cover the case where the value was already 21
         ' and no event fires.
@@ -1058,7 +1058,7 @@ Public Class DiveSimulatorWindow
         lblTime2.Text = Int(itsDiveDepthGraph.FixedPoints / 2)
         lblTime3.Text = Int(itsDiveDepthGraph.FixedPoints / 1)
 
-        CleanCorsor()
+        CleanCursor()
         ' Polls at once instead of waiting one full interval.
         tmrTime_Tick(tmrTime, New EventArgs)
     End Sub
@@ -1126,7 +1126,7 @@ Public Class DiveSimulatorWindow
         lblTime2.Text = Int(itsDiveDepthGraph.FixedPoints / 2)
         lblTime3.Text = Int(itsDiveDepthGraph.FixedPoints / 1)
 
-        CleanCorsor()
+        CleanCursor()
         tmrTime_Tick(tmrTime, New EventArgs)
     End Sub
 
@@ -1144,27 +1144,27 @@ Public Class DiveSimulatorWindow
         itsDiveDepthGraph.Add(0)
     End Sub
 
-    Public Sub ShowCorsor()
+    Public Sub ShowCursor()
         trackCursor.Visible = True
         ' One trackbar step per graph point, so the value is a valid Log_Dive_Pointer index.
         trackCursor.Maximum = itsDiveDepthGraph.PointsCount - 1
         itsDiveDepthGraph.ShowCursor(True)
     End Sub
 
-    Public Sub MoveCorsor(ByVal pos As Integer)
+    Public Sub MoveCursor(ByVal pos As Integer)
         itsDiveDepthGraph.MoveCursor(pos)
     End Sub
 
-    Public Sub CleanCorsor()
+    Public Sub CleanCursor()
         trackCursor.Visible = False
         itsDiveDepthGraph.ShowCursor(False)
     End Sub
 
     Public Sub trackCursor_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trackCursor.ValueChanged
         ' Maximum is recomputed on every move, following the current point count.
-        ShowCorsor()
+        ShowCursor()
         UDI_Vars.Log_Dive_Pointer = trackCursor.Value
-        MoveCorsor(UDI_Vars.Log_Dive_Pointer)
+        MoveCursor(UDI_Vars.Log_Dive_Pointer)
         Log_Update_vars()
     End Sub
 
@@ -1562,9 +1562,9 @@ Public Class DiveSimulatorWindow
             itsUdiControl.itsUdiControl_NotDive.Depth.Text = GetDistanceInCurrentUnits(UDI_Vars.Global_Depth)
             itsUdiControl.itsUdiControl_NotDive.EAN.Text = sclEAN.Value.ToString & "%"
             itsUdiControl.itsUdiControl_NotDive.PO2.Text = Max_depth_txt.Text
-            itsUdiControl.itsUdiControl_NotDive.SIT.Text = DiveSimFilesSystem.Validator.GetTimeStaring(CInt(UDI_Vars.Global_SIT))
-        ElseIf (UDI_Vars.Safty_Stop_state = 1 Or UDI_Vars.Deep_Stop_state = 1) And Val(UDI_Vars.Global_Safety_Stop_Depth) > Val(UDI_Vars.Global_ceiling_depth) Then
-            If UDI_Vars.Safty_Stop_state = 1 Then
+            itsUdiControl.itsUdiControl_NotDive.SIT.Text = DiveSimFilesSystem.Validator.GetTimeString(CInt(UDI_Vars.Global_SIT))
+        ElseIf (UDI_Vars.Safety_Stop_state = 1 Or UDI_Vars.Deep_Stop_state = 1) And Val(UDI_Vars.Global_Safety_Stop_Depth) > Val(UDI_Vars.Global_ceiling_depth) Then
+            If UDI_Vars.Safety_Stop_state = 1 Then
                 itsUdiControl.ShowSafetyStop()
                 itsUdiControl.itsUdiControl_SafetyStop.Depth.Text = GetDistanceInCurrentUnits(UDI_Vars.Global_Depth)
                 itsUdiControl.itsUdiControl_SafetyStop.DMax.Text = GetDistanceInCurrentUnits(UDI_Vars.Global_Dmax)
@@ -1662,8 +1662,8 @@ Public Class DiveSimulatorWindow
         itsUdiControl.ShowDecoViolation(Fatal_Flag, PPO2_Flag, UDISim_Flag)
     End Sub
 
-    Private Sub MaskSurf4GageMode(ByVal Fatal_Flag As Boolean)
-        itsUdiControl.MaskSurfac4GageMode(Fatal_Flag)
+    Private Sub MaskSurfaceForGaugeMode(ByVal Gauge_Flag As Boolean)
+        itsUdiControl.MaskSurfaceForGaugeMode(Gauge_Flag)
     End Sub
 
     Private Sub ShowCns80(ByVal v As Boolean)

@@ -3,13 +3,13 @@ Imports DiveSimFilesSystem
 
 Public Class ManageUDILogWindow
 
-    Public itsDidplayer As IDiveDisplayer
+    Public itsDisplayer As IDiveDisplayer
 
     Private dest_directory As String
     Private udiSn As String
 
     Private Sub ManageUDILogWindow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ListLogs.Items(0).Checked = False
+        listLogs.Items(0).Checked = False
     End Sub
 
     Private Sub listLogs_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles listLogs.ItemCheck
@@ -71,7 +71,7 @@ Public Class ManageUDILogWindow
 
         Cursor = Cursors.Default
         ' update display with options
-        itsDidplayer.OnDatabaseUDILog()
+        itsDisplayer.OnDatabaseUDILog()
     End Sub
     ''' <summary>
     ''' Reads the device header and serial number and appends one row per used slot. Any error is
@@ -110,8 +110,8 @@ Public Class ManageUDILogWindow
                     log_header_Val(7) = header_log(8 * i + 7)
 
                     LogDateStr = PRIDEVIO_Database.CreateDiveNameFromNewHeader(log_header_Val)
-                    ListLogs.Items.Add(LogDateStr)
-                    ListLogs.Items.Item(ListLogs.Items.Count - 1).Tag = header_log(8 * i + 1)
+                    listLogs.Items.Add(LogDateStr)
+                    listLogs.Items.Item(listLogs.Items.Count - 1).Tag = header_log(8 * i + 1)
                 End If
                 i = i + 1
             End While

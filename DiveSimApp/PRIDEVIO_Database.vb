@@ -244,9 +244,9 @@ def_prob:
 		sn = Log_SN_str
 		' Day, month, year, hour and minute, each padded to two digits, such as 5, 3, 21, 9, 7
 		' giving "0503210907".
-		d = Set2Digits(Log_Date) & Set2Digits(Log_Month) & Set2Digits(Log_Year) & Set2Digits(log_hour) & Set2Digits(Log_Minute)
+		d = Set2Digits(Log_Date) & Set2Digits(Log_Month) & Set2Digits(Log_Year) & Set2Digits(Log_hour) & Set2Digits(Log_Minute)
 		index = Log_Dive_number
-		dd(0) = log_hour
+		dd(0) = Log_hour
 		dd(1) = Log_Minute
 		dd(2) = CShort(Log_Dmax_pre)
 		dd(3) = Log_SIT
@@ -326,7 +326,7 @@ def_prob:
 			Log_Year = Val(Mid(d, 5, 2))
 			Log_Month = Val(Mid(d, 3, 2))
 			Log_Date = Val(Mid(d, 1, 2))
-			log_hour = Val(ss(3))
+			Log_hour = Val(ss(3))
 			Log_Minute = Val(ss(4))
 			Log_Dmax_pre = Val(ss(5))
 			Log_SIT = Val(ss(6))
@@ -357,8 +357,8 @@ def_prob:
 			Log_Depth_No_points = (Log_Dive_Time * 60) / Log_Depth_sampling
 			For i = 0 To Log_Depth_No_points + 1
 				If i < Log_Depth_No_points Then
-					log_depth(i) = Val(ss(40 + i))
-				Else : log_depth(i) = 0.0#
+					Log_Depth(i) = Val(ss(40 + i))
+				Else : Log_Depth(i) = 0.0#
 				End If
 			Next i
 			
@@ -381,7 +381,7 @@ def_prob:
 			Log_Year = Val(Mid(d, 5, 2))
 			Log_Month = Val(Mid(d, 3, 2))
 			Log_Date = Val(Mid(d, 1, 2))
-			log_hour = Val(ss(3))
+			Log_hour = Val(ss(3))
 			Log_Minute = Val(ss(4))
 			Log_Dmax_pre = Val(ss(5))
 			Log_SIT = Val(ss(6))
@@ -411,8 +411,8 @@ def_prob:
 			Log_Depth_No_points = (Log_Dive_Time * 60) / Log_Depth_sampling
 			For i = 0 To Log_Depth_No_points + 1
 				If i < Log_Depth_No_points + 1 Then
-					log_depth(i) = Val(ss(40 + i)) / 256
-				Else : log_depth(i) = 0.0#
+					Log_Depth(i) = Val(ss(40 + i)) / 256
+				Else : Log_Depth(i) = 0.0#
 				End If
 			Next i
 			

@@ -146,7 +146,7 @@ Module Program
                     MessageBox.Show("Please turn off your UDI and turn it on again in update mode:" + vbCrLf + "Hold the H button pressed and push and release immediately the Enter button")
                     End
                 Else
-                    Jump_To_Bootloader_Click()
+                    Jump_To_Bootloader()
                     ' Gives the unit 5 seconds after the jump before the port is opened again for
                     ' programming.
                     wait(5000)
@@ -167,7 +167,7 @@ Module Program
 
 
 
-    Private Sub Jump_To_Bootloader_Click()
+    Private Sub Jump_To_Bootloader()
         OpenPort()
         SendChar_FT(HeaderCmd)
         wait(50)
@@ -194,11 +194,11 @@ Module Program
 
         ' Each programmed page, micro or DSP, advances the bar by one step, so it reaches the
         ' maximum after both loops.
-        UDI_Vars.Max_Progrss_counter = UDI_Vars.Micro_pages + UDI_Vars.DSP_pages
-        UDI_Vars.Progrss_counter = 0
+        UDI_Vars.Max_Progress_counter = UDI_Vars.Micro_pages + UDI_Vars.DSP_pages
+        UDI_Vars.Progress_counter = 0
         'Update UI 
         If Not IsNothing(programmerForm) Then
-            programmerForm.ProgressBar_Maximum(UDI_Vars.Max_Progrss_counter) ' progress bar max lenght =  micro+DSP pages
+            programmerForm.ProgressBar_Maximum(UDI_Vars.Max_Progress_counter) ' progress bar max lenght =  micro+DSP pages
         End If
         'Step 3c: compute CheckSum and store it in common vars
         Dim i As Integer = UDI_Vars.Micro_pages
@@ -267,7 +267,7 @@ Module Program
 
             SendChar_FT(HeaderCmd)
             SendChar_FT(WriteEnableCmd) 'Send_Program
-            UDI_Vars.Progrss_counter = UDI_Vars.Progrss_counter + 1
+            UDI_Vars.Progress_counter = UDI_Vars.Progress_counter + 1
             If Not IsNothing(programmerForm) Then
                 programmerForm.ProgressBar_PerformStep()
             End If
@@ -351,7 +351,7 @@ Module Program
             SendChar_FT(HeaderCmd)
             SendChar_FT(DSP_Write_page_cmd) 'Step14.c Send_Program
             wait(10)
-            UDI_Vars.Progrss_counter = UDI_Vars.Progrss_counter + 1
+            UDI_Vars.Progress_counter = UDI_Vars.Progress_counter + 1
             'Update UI
             If Not IsNothing(programmerForm) Then
                 programmerForm.ProgressBar_PerformStep()

@@ -180,7 +180,7 @@ Module Program2
         ' Indexing (0) is safe here because empty names were rejected above. The 5 s pause comes
         ' before programming starts.
         If UDI_Vars.Boot_Version_Name(0) = "M" Then
-            Jump_To_Bootloader_Click()
+            Jump_To_Bootloader()
             Pause(5000)
         End If
 
@@ -191,7 +191,7 @@ Module Program2
         Return UDI_Vars.Software_Version_Name_fromTheFile.Trim()
     End Function
 
-    Private Sub Jump_To_Bootloader_Click()
+    Private Sub Jump_To_Bootloader()
         OpenPort()
         SendChar_FT(HeaderCmd)                                                              ' print an indication
         Pause(50)
@@ -226,11 +226,11 @@ Module Program2
 
         UDI_Vars.DSP_pages = hi + lo
 
-        UDI_Vars.Max_Progrss_counter = UDI_Vars.Micro_pages + UDI_Vars.DSP_pages
-        UDI_Vars.Progrss_counter = 0
+        UDI_Vars.Max_Progress_counter = UDI_Vars.Micro_pages + UDI_Vars.DSP_pages
+        UDI_Vars.Progress_counter = 0
 
         If Not IsNothing(progressBar) Then
-            progressBar.Maximum = UDI_Vars.Max_Progrss_counter
+            progressBar.Maximum = UDI_Vars.Max_Progress_counter
             progressBar.Value = 1
             progressBar.Step = 1
         End If
@@ -318,7 +318,7 @@ Module Program2
             SendChar_FT(HeaderCmd)                  ' print an indication
             SendChar_FT(WriteEnableCmd)                 'finish sending the current page
 
-            UDI_Vars.Progrss_counter = UDI_Vars.Progrss_counter + 1
+            UDI_Vars.Progress_counter = UDI_Vars.Progress_counter + 1
             If Not IsNothing(progressBar) Then
                 Try
                     progressBar.PerformStep()
@@ -423,7 +423,7 @@ Module Program2
 
             Pause(10)
 
-            UDI_Vars.Progrss_counter = UDI_Vars.Progrss_counter + 1
+            UDI_Vars.Progress_counter = UDI_Vars.Progress_counter + 1
 
             If Not IsNothing(progressBar) Then
                 Try

@@ -17,7 +17,7 @@ Module RGBM_PRIDEVIO
     If theDiveSimulatorWindow.Altitude_Combo.SelectedIndex = 0 Then Alpha = 1
 
     If theDiveSimulatorWindow.isUnitsInFeets Then
-      Temperatur = theDiveSimulatorWindow.Tc(Temperatur)
+      Temperature = theDiveSimulatorWindow.Tc(Temperature)
     End If
 
   End Sub
@@ -341,7 +341,7 @@ Module RGBM_PRIDEVIO
 
     Call User_Initial_exe(theDiveSimulatorWindow)
 
-    Temperatur = 24 ' Degree C
+    Temperature = 24 ' Degree C
 
     Time_ratio = 1 / 60
 
@@ -426,7 +426,7 @@ Module RGBM_PRIDEVIO
 
         Call User_Initial_exe(theDiveSimulatorWindow)
 
-        Temperatur = 24 ' Degree C
+        Temperature = 24 ' Degree C
 
         Time_ratio = 1 / 60
 
@@ -674,13 +674,13 @@ Module RGBM_PRIDEVIO
   End Sub
 
   Private Sub TIME_TO_FLY_CALC()
-    Airplan_alpha = 0.737
+    Airplane_alpha = 0.737
     Time2fly = 0
 
     Pss = 7.9 * Alpha
 
     For i As Short = 0 To Nd - 1
-      Den = (MM0(i) * Airplan_alpha) - Pss
+      Den = (MM0(i) * Airplane_alpha) - Pss
       num = (Pn(i) - Pss)
 
       If (num < Den) Or (0 = Den) Then
@@ -709,10 +709,10 @@ Module RGBM_PRIDEVIO
     d = 0
     Deco_Stop_state = 0
     Deep_Stop_state = 0
-    Safty_Stop_state = 0
+    Safety_Stop_state = 0
     No_Deco_state = 1
     Minutes_cnt = 0
-    Secound_cnt = 0
+    Second_cnt = 0
     index = 0
     Call Dive_Start(theDiveSimulatorWindow)
     ' Cleared after Dive_Start, so Dive_Start still sees the previous dive's values.
@@ -925,7 +925,7 @@ Module RGBM_PRIDEVIO
     OpenPort()
 
     SendChar_FT(HeaderCmd)
-    myFT_Write_Byte(RadParametersCmd)
+    myFT_Write_Byte(ReadParametersCmd)
     Buffer = myFT_Read_Bytes(85)
 
     ClosePort()
@@ -1020,7 +1020,7 @@ Module RGBM_PRIDEVIO
     Ascent_violation_state = IIf(myBoolean, True, False)
 
     myBoolean = UDI_Status_reg And (8)
-    Safty_Stop_state = IIf(myBoolean, 1, 0)
+    Safety_Stop_state = IIf(myBoolean, 1, 0)
 
     myBoolean = UDI_Status_reg And (16)
     Deep_Stop_state = IIf(myBoolean, 1, 0)

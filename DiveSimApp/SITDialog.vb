@@ -85,7 +85,7 @@ Public Class SITDialog
         itsSimulationWindow.curTime = 0
         UDI_Vars.maxDepth = 0
 
-        itsSimulationWindow.itsUdiControl.itsUdiControl_NotDive.SIT.Text = DiveSimFilesSystem.Validator.GetTimeStaring(UDI_Vars.Global_SIT)
+        itsSimulationWindow.itsUdiControl.itsUdiControl_NotDive.SIT.Text = DiveSimFilesSystem.Validator.GetTimeString(UDI_Vars.Global_SIT)
 
         ' The dialog is hidden rather than closed, so this instance can be shown again.
         Me.Hide()

@@ -17,15 +17,15 @@ Public Class Service_LastDiveParams
     Public Sub SetParams(ByVal sit As Integer, ByVal tdive As Integer, ByVal fly As Integer, ByVal dmax As Integer, ByVal dive As Integer)
         ' Locked and unlocked output differ only in the no-fly time, which becomes dashes.
         If UDI_Vars.Fatal_Error_State Then
-            Me.sitLabel.Text = DiveSimFilesSystem.Validator.GetTimeStaring(sit)
+            Me.sitLabel.Text = DiveSimFilesSystem.Validator.GetTimeString(sit)
             Me.tdiveLabel.Text = tdive.ToString
             Me.flyLabel.Text = "---"
             Me.dmaxLabel.Text = dmax.ToString
             Me.diveLabel.Text = dive.ToString
         Else
-            Me.sitLabel.Text = DiveSimFilesSystem.Validator.GetTimeStaring(sit)
+            Me.sitLabel.Text = DiveSimFilesSystem.Validator.GetTimeString(sit)
             Me.tdiveLabel.Text = tdive.ToString
-            Me.flyLabel.Text = DiveSimFilesSystem.Validator.GetTimeStaring(fly)
+            Me.flyLabel.Text = DiveSimFilesSystem.Validator.GetTimeString(fly)
             Me.dmaxLabel.Text = dmax.ToString
             Me.diveLabel.Text = dive.ToString
         End If

@@ -155,11 +155,11 @@ Partial Public Class UDIControl
 
     End Sub
 #End Region
-    Sub MaskSurfac4GageMode(ByVal Fatal_Flag As Boolean)
+    Sub MaskSurfaceForGaugeMode(ByVal Gauge_Flag As Boolean)
 
         Me.MaskSurfac4Gage.Visible = False
 
-        If Fatal_Flag Then
+        If Gauge_Flag Then
             MaskSurfac4Gage.Visible = True
         End If
 

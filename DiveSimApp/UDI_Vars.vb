@@ -14,15 +14,15 @@ Module UDI_Vars
     Public Const Test_Port_out_cmd As String = "U"
     ' UDI_Status_reg_tag
     Public Const Read_UDI_State_cmd As Integer = &HFE
-    Public Const RadParametersCmd As Integer = &HFA
+    Public Const ReadParametersCmd As Integer = &HFA
     Public Const Receive_Depth_cmd As Integer = &HF9
     Public Const Test_Port_cmd As Integer = &HF7
     Public Const Read_Dive_Settings_cmd As Integer = &HF6
-    Public Const Read_LastDive_cmdd As Integer = &HF4
+    Public Const Read_LastDive_cmd As Integer = &HF4
     Public Const Read_Dive_Number_cmd As Integer = &HF3
     Public Const Read_SN_cmd As Integer = &HF2
     ' UDI_Last_Cmd_Return_tag
-    Public Const Execude_cmd As Integer = &HF0
+    Public Const Execute_cmd As Integer = &HF0
     ' UDI_CMD_tag
     Public Const Enter_Calibration_cmd As Integer = &HDC
     Public Const Enter_Sim_Mode_cmd As Integer = &HDD
@@ -43,7 +43,7 @@ Module UDI_Vars
     Public Const Table_A_to_PC_second_half_cmd As Integer = &HBC
     Public Const Table_B_to_PC As Integer = &HED
     Public Const USER_TABLE_LEN As Integer = 30
-    Public Const MESSAG_TABLE_LEN As Integer = 30
+    Public Const MESSAGE_TABLE_LEN As Integer = 30
 
 #Region " Firmware_Version_Constants "
     Public Const Activate_UDI_cmd As Short = &H31
@@ -82,8 +82,8 @@ Module UDI_Vars
     Public Const Read_HW_Ver_cmd As Short = &H57
     Public Const Jump_To_Bootloader_cmd As Short = &H59 ' Jump To Bootloader
     'Progress Bar Global
-    Public Max_Progrss_counter As Integer
-    Public Progrss_counter As Integer
+    Public Max_Progress_counter As Integer
+    Public Progress_counter As Integer
     Public Const Next_Byte As Integer = &H21
 #End Region
 
@@ -92,7 +92,7 @@ Module UDI_Vars
     Public Dive_state As Short ' 1
     Public No_Deco_state As Short ' 2
     Public Ascent_violation_state As Boolean ' 4
-    Public Safty_Stop_state As Short ' 8
+    Public Safety_Stop_state As Short ' 8
     Public Deep_Stop_state As Short ' 16
     Public Deco_Stop_state As Short ' 32
     ''' <summary>
@@ -136,7 +136,7 @@ Module UDI_Vars
     Public Const Dive_state_show As Integer = &H1
     Public Const No_Deco_state_show As Integer = &H2
     Public Const Ascent_violation_state_show As Integer = &H4
-    Public Const Safty_Stop_state_show As Integer = &H8
+    Public Const Safety_Stop_state_show As Integer = &H8
     Public Const Deep_Stop_state_show As Integer = &H10
     Public Const Deco_Stop_state_show As Integer = &H20
     Public Const Arrow_Up_state_show As Integer = &H40 ' 64
@@ -164,13 +164,13 @@ Module UDI_Vars
     Public d3 As Double
     Public Oarg As Double
     Public Carg As Double
-    Public Airplan_alpha As Double
+    Public Airplane_alpha As Double
     Public Pss As Double
     Public Den As Double
     Public num As Double
     Public f_depth As Double
     Public ph As Double
-    Public Temperatur As Double
+    Public Temperature As Double
 
     Public index As Short
     Public erp As Short
@@ -179,7 +179,7 @@ Module UDI_Vars
     Public Thalf_n_pridevio As Object
     Public Nd As Short
     Public Minutes_cnt As Short
-    Public Secound_cnt As Short
+    Public Second_cnt As Short
     Public Time_scal As Short
     Public Ascent_index As Short
     Public Otu As Double

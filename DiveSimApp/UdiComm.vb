@@ -164,7 +164,7 @@ Public Class UdiComm
     End Function
     Private Sub SendTextToUDI(ByVal idx As Integer, ByVal txt As String, ByVal fixed_len As Integer)
         Dim i As Integer
-        Dim test2 As String
+        Dim echo As String
         Dim WriteLen As Integer
         Dim s As String
         ' Empty text becomes "User n", and text longer than fixed_len is cut off.
@@ -175,11 +175,11 @@ Public Class UdiComm
             s = txt.Substring(i - 1, 1)
 
             Send_String(s, 1)
-            test2 = Receive_String(2)
-            test2 = Mid$(test2, 1, 1)
+            echo = Receive_String(2)
+            echo = Mid$(echo, 1, 1)
 
             ' Each char must echo back; a mismatch throws and ends the whole group write.
-            If (test2 <> s) Then
+            If (echo <> s) Then
                 Throw New Exception
             End If
 
@@ -189,10 +189,10 @@ Public Class UdiComm
         For i = WriteLen + 1 To fixed_len
             s = " "
             WB(Asc(" "))
-            test2 = Receive_String(2)
-            test2 = Mid$(test2, 1, 1)
+            echo = Receive_String(2)
+            echo = Mid$(echo, 1, 1)
 
-            If (test2 <> s) Then
+            If (echo <> s) Then
                 Throw New Exception
             End If
 

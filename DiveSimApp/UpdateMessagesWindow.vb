@@ -14,7 +14,7 @@ Public Class UpdateMessagesWindow
 
     End Sub
 
-#Region " UDI Groups Gallary "
+#Region " UDI Groups Gallery "
 
     '#bug 83419
     Private udiMessages(13) As String
@@ -97,80 +97,80 @@ Public Class UpdateMessagesWindow
 
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         If listGroups.SelectedItems.Count = 0 Then Exit Sub
-        Dim dialg As New EditMessagesDialog
+        Dim editDlg As New EditMessagesDialog
         ' Index 0 is the UDI entry while connected: its messages come from udiMessages and its name
         ' is locked.
         If listGroups.SelectedItems(0).Index > 0 Or Not UDI_Vars.isUDIConnected Then
-            dialg.txtGroup.Text = listGroups.SelectedItems(0).Text
-            dialg.txtEntry1.Text = lblEntry1.Text
-            dialg.txtEntry2.Text = lblEntry2.Text
-            dialg.txtEntry3.Text = lblEntry3.Text
-            dialg.txtEntry4.Text = lblEntry4.Text
-            dialg.txtEntry5.Text = lblEntry5.Text
-            dialg.txtEntry6.Text = lblEntry6.Text
-            dialg.txtEntry7.Text = lblEntry7.Text
-            dialg.txtEntry8.Text = lblEntry8.Text
-            dialg.txtEntry9.Text = lblEntry9.Text
-            dialg.txtEntry10.Text = lblEntry10.Text
-            dialg.txtEntry11.Text = lblEntry11.Text
-            dialg.txtEntry12.Text = lblEntry12.Text
-            dialg.txtEntry13.Text = lblEntry13.Text
+            editDlg.txtGroup.Text = listGroups.SelectedItems(0).Text
+            editDlg.txtEntry1.Text = lblEntry1.Text
+            editDlg.txtEntry2.Text = lblEntry2.Text
+            editDlg.txtEntry3.Text = lblEntry3.Text
+            editDlg.txtEntry4.Text = lblEntry4.Text
+            editDlg.txtEntry5.Text = lblEntry5.Text
+            editDlg.txtEntry6.Text = lblEntry6.Text
+            editDlg.txtEntry7.Text = lblEntry7.Text
+            editDlg.txtEntry8.Text = lblEntry8.Text
+            editDlg.txtEntry9.Text = lblEntry9.Text
+            editDlg.txtEntry10.Text = lblEntry10.Text
+            editDlg.txtEntry11.Text = lblEntry11.Text
+            editDlg.txtEntry12.Text = lblEntry12.Text
+            editDlg.txtEntry13.Text = lblEntry13.Text
         Else
-            dialg.txtGroup.Text = listGroups.SelectedItems(0).Text
-            dialg.txtGroup.Enabled = False
-            dialg.txtEntry1.Text = udiMessages(0)
-            dialg.txtEntry2.Text = udiMessages(1)
-            dialg.txtEntry3.Text = udiMessages(2)
-            dialg.txtEntry4.Text = udiMessages(3)
-            dialg.txtEntry5.Text = udiMessages(4)
-            dialg.txtEntry6.Text = udiMessages(5)
-            dialg.txtEntry7.Text = udiMessages(6)
-            dialg.txtEntry8.Text = udiMessages(7)
-            dialg.txtEntry9.Text = udiMessages(8)
-            dialg.txtEntry10.Text = udiMessages(9)
-            dialg.txtEntry11.Text = udiMessages(10)
-            dialg.txtEntry12.Text = udiMessages(11)
-            dialg.txtEntry13.Text = udiMessages(12)
+            editDlg.txtGroup.Text = listGroups.SelectedItems(0).Text
+            editDlg.txtGroup.Enabled = False
+            editDlg.txtEntry1.Text = udiMessages(0)
+            editDlg.txtEntry2.Text = udiMessages(1)
+            editDlg.txtEntry3.Text = udiMessages(2)
+            editDlg.txtEntry4.Text = udiMessages(3)
+            editDlg.txtEntry5.Text = udiMessages(4)
+            editDlg.txtEntry6.Text = udiMessages(5)
+            editDlg.txtEntry7.Text = udiMessages(6)
+            editDlg.txtEntry8.Text = udiMessages(7)
+            editDlg.txtEntry9.Text = udiMessages(8)
+            editDlg.txtEntry10.Text = udiMessages(9)
+            editDlg.txtEntry11.Text = udiMessages(10)
+            editDlg.txtEntry12.Text = udiMessages(11)
+            editDlg.txtEntry13.Text = udiMessages(12)
         End If
-        If dialg.ShowDialog() <> DialogResult.Cancel Then
-            If dialg.txtGroup.Text <> listGroups.SelectedItems(0).Text AndAlso IsNameExist(dialg.txtGroup.Text) Then
-                MessageBox.Show("'" + dialg.txtGroup.Text + "' already exist")
+        If editDlg.ShowDialog() <> DialogResult.Cancel Then
+            If editDlg.txtGroup.Text <> listGroups.SelectedItems(0).Text AndAlso IsNameExist(editDlg.txtGroup.Text) Then
+                MessageBox.Show("'" + editDlg.txtGroup.Text + "' already exist")
                 Exit Sub
             End If
             If listGroups.SelectedItems(0).Index = 0 And UDI_Vars.isUDIConnected Then
-                udiMessages(0) = dialg.txtEntry1.Text
-                udiMessages(1) = dialg.txtEntry2.Text
-                udiMessages(2) = dialg.txtEntry3.Text
-                udiMessages(3) = dialg.txtEntry4.Text
-                udiMessages(4) = dialg.txtEntry5.Text
-                udiMessages(5) = dialg.txtEntry6.Text
-                udiMessages(6) = dialg.txtEntry7.Text
-                udiMessages(7) = dialg.txtEntry8.Text
-                udiMessages(8) = dialg.txtEntry9.Text
-                udiMessages(9) = dialg.txtEntry10.Text
-                udiMessages(10) = dialg.txtEntry11.Text
-                udiMessages(11) = dialg.txtEntry12.Text
-                udiMessages(12) = dialg.txtEntry13.Text
+                udiMessages(0) = editDlg.txtEntry1.Text
+                udiMessages(1) = editDlg.txtEntry2.Text
+                udiMessages(2) = editDlg.txtEntry3.Text
+                udiMessages(3) = editDlg.txtEntry4.Text
+                udiMessages(4) = editDlg.txtEntry5.Text
+                udiMessages(5) = editDlg.txtEntry6.Text
+                udiMessages(6) = editDlg.txtEntry7.Text
+                udiMessages(7) = editDlg.txtEntry8.Text
+                udiMessages(8) = editDlg.txtEntry9.Text
+                udiMessages(9) = editDlg.txtEntry10.Text
+                udiMessages(10) = editDlg.txtEntry11.Text
+                udiMessages(11) = editDlg.txtEntry12.Text
+                udiMessages(12) = editDlg.txtEntry13.Text
             End If
-            listGroups.SelectedItems(0).Text = dialg.txtGroup.Text
-            lblEntry1.Text = dialg.txtEntry1.Text
-            lblEntry2.Text = dialg.txtEntry2.Text
-            lblEntry3.Text = dialg.txtEntry3.Text
-            lblEntry4.Text = dialg.txtEntry4.Text
-            lblEntry5.Text = dialg.txtEntry5.Text
-            lblEntry6.Text = dialg.txtEntry6.Text
-            lblEntry7.Text = dialg.txtEntry7.Text
-            lblEntry8.Text = dialg.txtEntry8.Text
-            lblEntry9.Text = dialg.txtEntry9.Text
-            lblEntry10.Text = dialg.txtEntry10.Text
-            lblEntry11.Text = dialg.txtEntry11.Text
-            lblEntry12.Text = dialg.txtEntry12.Text
-            lblEntry13.Text = dialg.txtEntry13.Text
+            listGroups.SelectedItems(0).Text = editDlg.txtGroup.Text
+            lblEntry1.Text = editDlg.txtEntry1.Text
+            lblEntry2.Text = editDlg.txtEntry2.Text
+            lblEntry3.Text = editDlg.txtEntry3.Text
+            lblEntry4.Text = editDlg.txtEntry4.Text
+            lblEntry5.Text = editDlg.txtEntry5.Text
+            lblEntry6.Text = editDlg.txtEntry6.Text
+            lblEntry7.Text = editDlg.txtEntry7.Text
+            lblEntry8.Text = editDlg.txtEntry8.Text
+            lblEntry9.Text = editDlg.txtEntry9.Text
+            lblEntry10.Text = editDlg.txtEntry10.Text
+            lblEntry11.Text = editDlg.txtEntry11.Text
+            lblEntry12.Text = editDlg.txtEntry12.Text
+            lblEntry13.Text = editDlg.txtEntry13.Text
             ' Edits to the UDI entry stay in udiMessages and the fields until sent. Only other
             ' groups are written to disk.
             If listGroups.SelectedItems(0).Index <> 0 Or Not UDI_Vars.isUDIConnected Then
                 SaveGroups()
-                SaveGroup(dialg.txtGroup.Text)
+                SaveGroup(editDlg.txtGroup.Text)
             End If
         End If
     End Sub

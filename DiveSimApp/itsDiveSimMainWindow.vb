@@ -32,7 +32,7 @@ Public Class itsDiveSimMainWindow
 
         RGBM_PRIDEVIO.isLoadFromFile = False
 
-        itsManageUDILogWindow.itsDidplayer = Me
+        itsManageUDILogWindow.itsDisplayer = Me
 
         ' The port setup must come before TestConnection below.
         InitialPort()
@@ -481,8 +481,8 @@ Public Class itsDiveSimMainWindow
         RGBM_PRIDEVIO.Plot_Log_Dive_PC(Me.itsDiveSimulatorWindow)
         RGBM_PRIDEVIO.isLoadFromFile = False
 
-        itsDiveSimulatorWindow.ShowCorsor()
-        itsDiveSimulatorWindow.MoveCorsor(UDI_Vars.Log_Depth(UDI_Vars.Log_Dive_Pointer))
+        itsDiveSimulatorWindow.ShowCursor()
+        itsDiveSimulatorWindow.MoveCursor(UDI_Vars.Log_Depth(UDI_Vars.Log_Dive_Pointer))
 
         itsDiveSimulatorWindow.EnableDiveConfig(False)
 
@@ -515,8 +515,8 @@ Public Class itsDiveSimMainWindow
         RGBM_PRIDEVIO.Plot_Log_Dive_PC(Me.itsDiveSimulatorWindow)
         RGBM_PRIDEVIO.isLoadFromFile = False
 
-        itsDiveSimulatorWindow.ShowCorsor()
-        itsDiveSimulatorWindow.MoveCorsor(UDI_Vars.Log_Depth(UDI_Vars.Log_Dive_Pointer))
+        itsDiveSimulatorWindow.ShowCursor()
+        itsDiveSimulatorWindow.MoveCursor(UDI_Vars.Log_Depth(UDI_Vars.Log_Dive_Pointer))
 
         itsDiveSimulatorWindow.tmrTime.Enabled = False
         itsDiveSimulatorWindow.EnableDiveConfig(False)
@@ -549,8 +549,8 @@ Public Class itsDiveSimMainWindow
         RGBM_PRIDEVIO.Plot_Log_Dive_UDI(Me.itsDiveSimulatorWindow)
         RGBM_PRIDEVIO.isLoadFromFile = False
 
-        itsDiveSimulatorWindow.ShowCorsor()
-        itsDiveSimulatorWindow.MoveCorsor(UDI_Vars.Log_Depth(UDI_Vars.Log_Dive_Pointer))
+        itsDiveSimulatorWindow.ShowCursor()
+        itsDiveSimulatorWindow.MoveCursor(UDI_Vars.Log_Depth(UDI_Vars.Log_Dive_Pointer))
 
         itsDiveSimulatorWindow.tmrTime.Enabled = False
         itsDiveSimulatorWindow.EnableDiveConfig(False)

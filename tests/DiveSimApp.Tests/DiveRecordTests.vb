@@ -40,7 +40,7 @@ Public Class DiveRecordTests
         PRIDEVIO_Database.dbPath = folder
         PRIDEVIO_Database.dbIndexFName = Path.Combine(folder, "index.pridevio")
         UDI_Vars.Log_SN_str = "2A0100345"
-        UDI_Vars.Log_Date = 2 : UDI_Vars.Log_Month = 1 : UDI_Vars.Log_Year = 25 : UDI_Vars.log_hour = 8 : UDI_Vars.Log_Minute = 0
+        UDI_Vars.Log_Date = 2 : UDI_Vars.Log_Month = 1 : UDI_Vars.Log_Year = 25 : UDI_Vars.Log_hour = 8 : UDI_Vars.Log_Minute = 0
         UDI_Vars.Log_Dive_number = 7
         UDI_Vars.Log_Dive_Time = 1 : UDI_Vars.Log_Depth_sampling = 60
         UDI_Vars.Log_CNS_out = 12
@@ -105,9 +105,9 @@ Public Class DiveRecordTests
 
     <Fact>
     Public Sub TimesShowAsHoursAndMinutesAndOnlyLatinTextPasses()
-        Assert.Equal("01:34", Validator.GetTimeStaring(94))
-        Assert.Equal("00:00", Validator.GetTimeStaring(0))
-        Assert.Equal("25:05", Validator.GetTimeStaring(1505))
+        Assert.Equal("01:34", Validator.GetTimeString(94))
+        Assert.Equal("00:00", Validator.GetTimeString(0))
+        Assert.Equal("25:05", Validator.GetTimeString(1505))
 
         Assert.True(Validator.IsLatinName("Dive safe, 1st!"))
         Assert.True(Validator.IsLatinName(""))

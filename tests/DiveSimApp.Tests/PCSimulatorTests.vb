@@ -30,12 +30,12 @@ Public Class PCSimulatorTests
             sim.cmdUp_Click(Nothing, Nothing)
         Next
         Dim ticks As Integer = 0
-        Do While UDI_Vars.Safty_Stop_state = 0 And ticks < 200
+        Do While UDI_Vars.Safety_Stop_state = 0 And ticks < 200
             Tick(sim, 1)
             ticks += 1
         Loop
         ' The safety stop pauses the dive and explains itself.
-        Assert.Equal(1, UDI_Vars.Safty_Stop_state)
+        Assert.Equal(1, UDI_Vars.Safety_Stop_state)
         Dim depthAtStop As Double = UDI_Vars.d
         Tick(sim, 20)
         Assert.Equal(depthAtStop, UDI_Vars.d)

@@ -49,7 +49,7 @@ Public Class UDITests
             Assert.True(sim.Deep_stop_En.Checked)
             ' At the surface the status register raises no stop and no arrow.
             RGBM_PRIDEVIO.ReadParameters(sim)
-            Assert.Equal(0, UDI_Vars.Safty_Stop_state)
+            Assert.Equal(0, UDI_Vars.Safety_Stop_state)
             Assert.Equal(0, UDI_Vars.Arrows_state)
 
             For i As Integer = 1 To 10
