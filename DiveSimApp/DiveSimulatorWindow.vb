@@ -344,7 +344,7 @@ Public Class DiveSimulatorWindow
             Next
 
             ' The axis labels follow the graph's current top percentage, at full and half scale.
-            LabelTMax.Text = (itsTissueSaturationGraph.itsMaxPercent / 1).ToString
+            LabelTMax.Text = itsTissueSaturationGraph.itsMaxPercent.ToString
             LabelTMid.Text = (itsTissueSaturationGraph.itsMaxPercent / 2).ToString
 
             records = records + 1
@@ -381,7 +381,7 @@ Public Class DiveSimulatorWindow
             ' While a device event is pending (Event_Status not 0), the press is only recorded as
             ' 2. cmdDown and cmdLevel record 3 and 4.
             If DeviceCommunication.Event_Status = 0 Then
-                If UDI_Vars.Mode = 0 Then
+                If UDI_Vars.Mode = MODE_PC_SIMULATOR Then
                     ' In PC mode the rate is frozen while paused; the device-mode block below does
                     ' not check pause.
                     If pause = True Then Exit Sub
@@ -398,7 +398,7 @@ Public Class DiveSimulatorWindow
                     End If
                 End If
 
-                If UDI_Vars.Mode = 1 Then
+                If UDI_Vars.Mode = MODE_UDI_SIMULATOR Then
                     dFactor = dFactor + 1
                     If dFactor >= 15 Then dFactor = 15
                     ' show feet value
@@ -469,9 +469,9 @@ Public Class DiveSimulatorWindow
         ' Truncates the raw ceiling to half-unit steps: 1000 becomes Int(7.81) = 7, then 3.5.
         UDI_Vars.UDI_ceiling_depth = Int(UDI_Vars.UDI_ceiling_depth / 128) / 2
 
-        ' Bit &H40 of the status register is the in-dive flag. It alone decides surface versus
+        ' DIVE_ON in the status register is the in-dive flag. It alone decides surface versus
         ' dive here and again at the end of this method.
-        If (UDI_Vars.UDI_Status_reg And &H40) = 0 Then 'if not in_dive flag
+        If (UDI_Vars.UDI_Status_reg And DIVE_ON) = 0 Then 'if not in_dive flag
 
             UDI_Vars.Dive_state = 0
             UDI_Vars.Global_SIT = UDI_Vars.UDI_SIT
@@ -553,7 +553,7 @@ Public Class DiveSimulatorWindow
             itsTissueSaturationGraph.SetTissueSaturationPercentage(i, v)
         Next
 
-        LabelTMax.Text = (itsTissueSaturationGraph.itsMaxPercent / 1).ToString
+        LabelTMax.Text = itsTissueSaturationGraph.itsMaxPercent.ToString
         LabelTMid.Text = (itsTissueSaturationGraph.itsMaxPercent / 2).ToString
 
 
@@ -584,7 +584,7 @@ Public Class DiveSimulatorWindow
         ' Edges against isDivingInProcess. The first poll with the in-dive bit opens a log entry
         ' and relabels the panel; the first poll without it closes the entry and offers saving.
         ' Every in-dive poll adds one depth point, so point spacing equals the poll interval.
-        If (UDI_Vars.UDI_Status_reg And &H40) <> 0 Then ' if in_dive flag
+        If (UDI_Vars.UDI_Status_reg And DIVE_ON) <> 0 Then ' if in_dive flag
             If Not isDivingInProcess Then
                 btnSave.Visible = False
                 ' udiSerialNumber must already be set through SetUDISN; it becomes the log SN and
@@ -620,7 +620,7 @@ Public Class DiveSimulatorWindow
         UDI_Vars.Deco_Stop_state = 0
 
         'Check in gauge mode flag from log
-        If (UDI_Vars.Log_Eta And &H40) <> 0 Then
+        If (UDI_Vars.Log_Eta And UDI_Control_Reg.Gauge_Mode) <> 0 Then
             MaskSurfaceForGaugeMode(True)
         Else
             MaskSurfaceForGaugeMode(False)
@@ -629,8 +629,8 @@ Public Class DiveSimulatorWindow
         UDI_Vars.Global_DiveIndex = UDI_Vars.Log_Dive_number
 
         'Fatal Error check
-        If UDI_Vars.Fatal_Error_State = False And UDI_Vars.Mem_Fatal_Error(UDI_Vars.Log_Dive_Pointer) = 1 And UDI_Vars.Fatal_Error_LogIndex = 32767 Then
-            ' 32767 means no error index is recorded yet. The first pointer at which the log shows
+        If UDI_Vars.Fatal_Error_State = False And UDI_Vars.Mem_Fatal_Error(UDI_Vars.Log_Dive_Pointer) = 1 And UDI_Vars.Fatal_Error_LogIndex = Short.MaxValue Then
+            ' Short.MaxValue means no error index is recorded yet. The first pointer at which the log shows
             ' a fatal error is kept, so the error shows at that point and every later one and
             ' clears when the cursor moves back before it.
             UDI_Vars.Fatal_Error_LogIndex = UDI_Vars.Log_Dive_Pointer
@@ -641,7 +641,7 @@ Public Class DiveSimulatorWindow
         Else
             UDI_Vars.Fatal_Error_State = False
             ' A PPO2 error is tracked the same way and also counts as a fatal error.
-            If UDI_Vars.PPO2_Error_State = False And UDI_Vars.Mem_PPO2_Error(UDI_Vars.Log_Dive_Pointer) = 1 And UDI_Vars.PPO2_Error_LogIndex = 32767 Then
+            If UDI_Vars.PPO2_Error_State = False And UDI_Vars.Mem_PPO2_Error(UDI_Vars.Log_Dive_Pointer) = 1 And UDI_Vars.PPO2_Error_LogIndex = Short.MaxValue Then
                 UDI_Vars.PPO2_Error_LogIndex = UDI_Vars.Log_Dive_Pointer
             End If
             'PPO2 Error check
@@ -709,7 +709,7 @@ Public Class DiveSimulatorWindow
             itsTissueSaturationGraph.SetTissueSaturationPercentage(i, v)
         Next
 
-        LabelTMax.Text = (itsTissueSaturationGraph.itsMaxPercent / 1).ToString
+        LabelTMax.Text = itsTissueSaturationGraph.itsMaxPercent.ToString
         LabelTMid.Text = (itsTissueSaturationGraph.itsMaxPercent / 2).ToString
 
         If UDI_Vars.Dive_state = 0 Then
@@ -763,7 +763,7 @@ Public Class DiveSimulatorWindow
 
     Sub cmdDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDown.Click
         If DeviceCommunication.Event_Status = 0 Then
-            If UDI_Vars.Mode = 0 Then
+            If UDI_Vars.Mode = MODE_PC_SIMULATOR Then
                 If pause = True Then Exit Sub
                 ' The first PC descent starts the clock and opens a new log entry. It also freezes
                 ' the configuration and the surface-interval count until the dive ends.
@@ -784,10 +784,10 @@ Public Class DiveSimulatorWindow
                 End If
                 cmdStopPlay.Enabled = True
             End If
-            If UDI_Vars.Mode = 1 Then 'udi simulator
+            If UDI_Vars.Mode = MODE_UDI_SIMULATOR Then
                 ' In device mode at the surface, the depth graph restarts at 0 before the new
                 ' dive.
-                If (UDI_Vars.UDI_Status_reg And &H40) = 0 Then 'if not in_dive flag
+                If (UDI_Vars.UDI_Status_reg And DIVE_ON) = 0 Then 'if not in_dive flag
                     itsDiveDepthGraph.Clear()
                     itsDiveDepthGraph.Add(0)
                 End If
@@ -819,12 +819,12 @@ Public Class DiveSimulatorWindow
     Sub cmdLevel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLevel.Click
         If DeviceCommunication.Event_Status = 0 Then
 
-            If UDI_Vars.Mode = 0 Then
+            If UDI_Vars.Mode = MODE_PC_SIMULATOR Then
                 dFactor = 0
                 lblFactor.Text = dFactor
             End If
 
-            If UDI_Vars.Mode = 1 Then 'udi simulator
+            If UDI_Vars.Mode = MODE_UDI_SIMULATOR Then
                 dFactor = 0
                 lblFactor.Text = dFactor
                 ' 1024 is the zero-rate value of the speed encoding.
@@ -859,7 +859,7 @@ Public Class DiveSimulatorWindow
 
     Private Sub tmrTime_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrTime.Tick
         'PC Simulator
-        If UDI_Vars.Mode = 0 Then
+        If UDI_Vars.Mode = MODE_PC_SIMULATOR Then
             runPcSimulator()
             ' runPcSimulator already ends with UpdateUdiDisplay, so PC mode repaints twice per
             ' tick.
@@ -867,12 +867,12 @@ Public Class DiveSimulatorWindow
         End If
 
         'UDI simulator
-        If UDI_Vars.Mode = 1 Then
+        If UDI_Vars.Mode = MODE_UDI_SIMULATOR Then
             runUdiSimulator()
             UpdateUdiDisplay()
         End If
 
-        If UDI_Vars.Mode = 2 Then
+        If UDI_Vars.Mode = MODE_LOG_SIMULATOR Then
             ' runLogSimulator is empty; the log is stepped through trackCursor instead.
             runLogSimulator()
             UpdateUdiDisplay()
@@ -896,7 +896,7 @@ Public Class DiveSimulatorWindow
 
         ' Mode still holds the previous mode here, so this command is sent only when leaving
         ' device mode. Mode becomes 0 only near the end of this method.
-        If UDI_Vars.Mode = 1 Then 'udi simulator
+        If UDI_Vars.Mode = MODE_UDI_SIMULATOR Then
             OpenPort()
             SendChar_FT(HeaderCmd)
             SendChar_FT(Enter_Normal_Mode_cmd)
@@ -956,10 +956,10 @@ Public Class DiveSimulatorWindow
             itsTissueSaturationGraph.SetTissueSaturationPercentage(i, 0)
         Next
 
-        LabelTMax.Text = (itsTissueSaturationGraph.itsMaxPercent / 1).ToString
+        LabelTMax.Text = itsTissueSaturationGraph.itsMaxPercent.ToString
         LabelTMid.Text = (itsTissueSaturationGraph.itsMaxPercent / 2).ToString
 
-        UDI_Vars.Mode = 0
+        UDI_Vars.Mode = MODE_PC_SIMULATOR
         ' Ascent alarm threshold used by runPcSimulator.
         UDI_Vars.Max_Ascent_rate = 10
 
@@ -1016,7 +1016,7 @@ Public Class DiveSimulatorWindow
         End If
 
         DeviceCommunication.Event_Status = 0
-        UDI_Vars.Mode = 1  ' UDI Simulator
+        UDI_Vars.Mode = MODE_UDI_SIMULATOR
         UDI_Vars.a = Read_Dive_Settings(Me)
 
         ' UDI_Alpha values 0 to 3 select Alpha; any other value leaves Alpha unchanged. Ps scales
@@ -1134,7 +1134,7 @@ Public Class DiveSimulatorWindow
         EnableDiveConfig(False)
         itsDiveDepthGraph.SetColor(Color.FromArgb(208, 241, 212))
         itsTissueSaturationGraph.SetGraphImage(0)
-        UDI_Vars.Mode = 2 'Log_Simulator
+        UDI_Vars.Mode = MODE_LOG_SIMULATOR
         ' runLogSimulator does nothing, so this 1 ms timer only repaints; the shown point changes
         ' through trackCursor.
         tmrTime.Interval = 1
@@ -1337,7 +1337,7 @@ Public Class DiveSimulatorWindow
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim diveIndex As Integer
-        If UDI_Vars.Mode = 0 Then
+        If UDI_Vars.Mode = MODE_PC_SIMULATOR Then
             Dim newName As String
             Dim saveForm As New SavePCSimulationForm
             If saveForm.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
@@ -1349,7 +1349,7 @@ Public Class DiveSimulatorWindow
             End If
             PRIDEVIO_Database.dbPath = DiveSimFilesSystem.FilesManager.GetPCSimulationsDirectory() & "\" & newName
         End If
-        If UDI_Vars.Mode = 1 Then
+        If UDI_Vars.Mode = MODE_UDI_SIMULATOR Then
             PRIDEVIO_Database.dbPath = DiveSimFilesSystem.FilesManager.GetUDISimulationsDirectory() & "\" & udiSerialNumber
         End If
         For diveIndex = 0 To itsDivesList.Count - 1
@@ -1613,7 +1613,7 @@ Public Class DiveSimulatorWindow
             itsUdiControl.itsUdiControl_DecoDive.Ceil.Text = UDI_Vars.Global_ceiling_depth
             itsUdiControl.itsUdiControl_DecoDive.DecoTime.Text = UDI_Vars.Global_deco_time
         End If
-        If UDI_Vars.Mode = 1 Then
+        If UDI_Vars.Mode = MODE_UDI_SIMULATOR Then
             ShowDecoViolation(UDI_Vars.Fatal_Error_State, UDI_Vars.PPO2_Error_State, True)
         Else
             ShowDecoViolation(UDI_Vars.Fatal_Error_State, UDI_Vars.PPO2_Error_State, False)

@@ -1164,7 +1164,7 @@ Module RGBM_PRIDEVIO
 
   Sub Load_Diving_Config(theDiveSimulatorWindow As DiveSimulatorWindow)
 
-    If Mode = 1 Then
+    If Mode = MODE_UDI_SIMULATOR Then
       ' Level L maps to index 4 - L, so the order is reversed.
       theDiveSimulatorWindow.Conserv_level.SelectedIndex = (8 - (UDI_Conserv_Level + 4))
 
@@ -1184,7 +1184,7 @@ Module RGBM_PRIDEVIO
       theDiveSimulatorWindow.sclEAN.Value = UDI_fO2
     End If
 
-    If Mode = 2 Then
+    If Mode = MODE_LOG_SIMULATOR Then
       theDiveSimulatorWindow.Conserv_level.SelectedIndex = Log_Model
 
       If (Log_Eta And UDI_Control_Reg.External_switch) = UDI_Control_Reg.External_switch Then
@@ -1217,7 +1217,7 @@ Module RGBM_PRIDEVIO
 
     theDiveSimulatorWindow.itsDiveDepthGraph.Clear()
 
-    Mode = 2 ' Mode = 2 Mean that this is a log plot !
+    Mode = MODE_LOG_SIMULATOR
 
     ' Minutes per sample; it must be set before RGBM_Const_Load so Lamda matches the sampling.
     Time_ratio = Log_Depth_sampling / 60
@@ -1364,7 +1364,7 @@ Module RGBM_PRIDEVIO
       Gauge_Mode_State = True
     End If
 
-    Mode = 2 ' Mode = 2 Mean that this is a log plot !
+    Mode = MODE_LOG_SIMULATOR
 
     Time_ratio = Log_Depth_sampling / 60
 
@@ -1502,7 +1502,7 @@ Module RGBM_PRIDEVIO
         theDiveSimulatorWindow.itsTissueSaturationGraph.SetTissueSaturationPercentage(j, Mem_Pn_Saturation(j, 0))
       Next
 
-      theDiveSimulatorWindow.LabelTMax.Text = (theDiveSimulatorWindow.itsTissueSaturationGraph.itsMaxPercent / 1).ToString
+      theDiveSimulatorWindow.LabelTMax.Text = theDiveSimulatorWindow.itsTissueSaturationGraph.itsMaxPercent.ToString
       theDiveSimulatorWindow.LabelTMid.Text = (theDiveSimulatorWindow.itsTissueSaturationGraph.itsMaxPercent / 2).ToString
 
     Catch ex As Exception

@@ -73,8 +73,8 @@ Partial Public Class UDIControl
 #Region "Dive speed"
     Sub SetDiveSpeed(ByVal speed As Short, ByVal Mode As Short)
 
-        ' Mode 1 always hides the bar, and so does any speed outside 1 to 10.
-        If Mode = 1 Then speed = 0
+        ' The UDI simulator always hides the bar, and so does any speed outside 1 to 10.
+        If Mode = MODE_UDI_SIMULATOR Then speed = 0
         If speed <= 0 Then
             DiveSpeed.Visible = False
             Exit Sub
@@ -110,7 +110,7 @@ Partial Public Class UDIControl
 
         ElseIf arrow_state = 2 Then
             ' IF NOT EXITING VIA UP ARROW AND NOT IN SLOW MOTION SOUND ALARM
-            If UDI_Vars.Mode <> 1 Or Not theDiveSimWnd.tmrTime.Enabled Then Call Sounds.SoundCaution()
+            If UDI_Vars.Mode <> MODE_UDI_SIMULATOR Or Not theDiveSimWnd.tmrTime.Enabled Then Call Sounds.SoundCaution()
             PictureCeilDown.Visible = True
             PictureCeilUp.Visible = False
         ElseIf arrow_state = 3 Then

@@ -98,7 +98,7 @@ Public Class itsDiveSimMainWindow
     Private Sub btnUpdateYourUDI_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUpdateYourUDI.Click
         ' Mode 1 only: opens the port, sends 255 then 222, and closes it. This runs before the
         ' dive and active-screen guard, so it is sent even when the click is otherwise ignored.
-        If UDI_Vars.Mode = 1 Then
+        If UDI_Vars.Mode = MODE_UDI_SIMULATOR Then
             OpenPort()
             SendChar_FT(HeaderCmd)
             SendChar_FT(Enter_Normal_Mode_cmd)
@@ -156,7 +156,7 @@ Public Class itsDiveSimMainWindow
             End If
         End If
 
-        If UDI_Vars.Mode = 1 Then
+        If UDI_Vars.Mode = MODE_UDI_SIMULATOR Then
             OpenPort()
             SendChar_FT(HeaderCmd)
             SendChar_FT(Enter_Normal_Mode_cmd)
@@ -226,7 +226,7 @@ Public Class itsDiveSimMainWindow
             btnPCSimulator.Image = imagesPCSimBtn.Images(0)
             btnUDISimulator.Image = imagesUDISimBtn.Images(Me.udiBtnImage)
 
-            If UDI_Vars.Mode = 1 Then
+            If UDI_Vars.Mode = MODE_UDI_SIMULATOR Then
                 OpenPort()
                 SendChar_FT(HeaderCmd)
                 SendChar_FT(Enter_Normal_Mode_cmd)
