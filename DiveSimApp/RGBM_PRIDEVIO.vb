@@ -744,9 +744,6 @@ Module RGBM_PRIDEVIO
 
     ClosePort()
 
-    Dim LogHeaderNum As Integer
-    LogHeaderNum = Header.Length
-
     Return Header
 
   End Function
@@ -759,7 +756,6 @@ Module RGBM_PRIDEVIO
 
     OpenPort()
 
-    Dim lastDiveString As String
     SendChar_FT(HeaderCmd)
     SendChar_FT(Set_Read_Sector_cmd)
     SendChar_FT(Sector_index)
@@ -779,11 +775,6 @@ Module RGBM_PRIDEVIO
     Next
 
     ClosePort()
-
-    Dim LogHeaderNum As Integer
-    LogHeaderNum = LastDive.Length
-
-    lastDiveString = "    " & lastDiveString
 
     Dim OffsetIndex As Short
 
@@ -1010,36 +1001,36 @@ Module RGBM_PRIDEVIO
     UDI_O2_max_depth = Bytes2Int(Buffer, i)
 
     Dim myBoolean As Boolean
-    myBoolean = UDI_Status_reg And ((0) + (1))
+    myBoolean = UDI_Status_reg And Dive_state_show
     Dive_state = IIf(myBoolean, 1, 0)
 
-    myBoolean = UDI_Status_reg And ((1) + (2) + (4))
+    myBoolean = UDI_Status_reg And (1 + 2 + 4)
     No_Deco_state = IIf(myBoolean, 1, 0)
 
-    myBoolean = UDI_Status_reg And (4)
+    myBoolean = UDI_Status_reg And Ascent_violation_state_show
     Ascent_violation_state = IIf(myBoolean, True, False)
 
-    myBoolean = UDI_Status_reg And (8)
+    myBoolean = UDI_Status_reg And Safety_Stop_state_show
     Safety_Stop_state = IIf(myBoolean, 1, 0)
 
-    myBoolean = UDI_Status_reg And (16)
+    myBoolean = UDI_Status_reg And Deep_Stop_state_show
     Deep_Stop_state = IIf(myBoolean, 1, 0)
 
-    myBoolean = UDI_Status_reg And (32)
+    myBoolean = UDI_Status_reg And Deco_Stop_state_show
     Deco_Stop_state = IIf(myBoolean, 1, 0)
 
     Arrows_state = 0
-    myBoolean = UDI_Status_reg And (256)
+    myBoolean = UDI_Status_reg And Arrow_Level_state_show
     If myBoolean Then
       Arrows_state = 1
     End If
 
-    myBoolean = UDI_Status_reg And (128)
+    myBoolean = UDI_Status_reg And Arrow_Down_state_show
     If myBoolean Then
       Arrows_state = 2
     End If
 
-    myBoolean = UDI_Status_reg And (64)
+    myBoolean = UDI_Status_reg And Arrow_Up_state_show
     If myBoolean Then
       Arrows_state = 3
     End If
