@@ -1017,7 +1017,7 @@ Public Class DiveSimulatorWindow
 
         DeviceCommunication.Event_Status = 0
         UDI_Vars.Mode = MODE_UDI_SIMULATOR
-        UDI_Vars.a = Read_Dive_Settings(Me)
+        Read_Dive_Settings(Me)
 
         ' UDI_Alpha values 0 to 3 select Alpha; any other value leaves Alpha unchanged. Ps scales
         ' with it, so Alpha 0.766 gives Ps = 6.05.
@@ -1071,7 +1071,7 @@ Public Class DiveSimulatorWindow
     Public Sub Update_UDI_Configuration()
         'udi simulator
 
-        UDI_Vars.a = Read_Dive_Settings(Me)
+        Read_Dive_Settings(Me)
 
         If UDI_Vars.UDI_Alpha = 3 Then
             UDI_Vars.Alpha = 0.657

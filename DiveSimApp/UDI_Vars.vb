@@ -247,7 +247,6 @@ Module UDI_Vars
     Public Deco_stop_flag As Object
     Public Deco_stop_flag_del As Object
     Public Pa As Object
-    Public a As Object
     Public Dive_Time_save As Object
     Public Time2fly_Text As Object
     Public Time2fly_tissue As Object

@@ -17,7 +17,7 @@ Public Class UpdateUsersWindow
             listGroups.Clear()
             ' The hidden backupList holds the styled "Current UDI users list" item used to rebuild
             ' row 0 after Clear.
-            listGroups.Items.Add(CType(backupList.Items(0).Text, String))
+            listGroups.Items.Add(backupList.Items(0).Text)
             listGroups.Items(0).Font = backupList.Items(0).Font
             listGroups.Items(0).ForeColor = backupList.Items(0).ForeColor
             LoadGroups()
@@ -58,7 +58,7 @@ Public Class UpdateUsersWindow
             Me.Refresh()
             If UDI_Vars.isUDIConnected Then
                 listGroups.Clear()
-                listGroups.Items.Add(CType(backupList.Items(0).Text, String))
+                listGroups.Items.Add(backupList.Items(0).Text)
                 listGroups.Items(0).Font = backupList.Items(0).Font
                 listGroups.Items(0).ForeColor = backupList.Items(0).ForeColor
                 LoadGroups()
@@ -217,11 +217,11 @@ Public Class UpdateUsersWindow
         If listGroups.SelectedItems.Count = 0 Then Exit Sub
 
         ' Selecting the device row opens the port and reads the device every time.
-        LoadGroup(CType(listGroups.SelectedItems(0).Text, String))
+        LoadGroup(listGroups.SelectedItems(0).Text)
         btnEdit.Visible = True
         btnDelete.Visible = ((listGroups.SelectedItems(0).Index <> 0) Or Not UDI_Vars.isUDIConnected)
         Dim qot As String = """"
-        lblCaption.Text = qot & CStr(listGroups.SelectedItems(0).Text) & qot & " users:"
+        lblCaption.Text = qot & listGroups.SelectedItems(0).Text & qot & " users:"
     End Sub
 
     Private Sub LoadGroups()
@@ -245,7 +245,7 @@ L0:
         groupsF = New UsersGroupsFile
         ' Skips row 0 while connected so the device row is never saved as a group.
         For i = If(UDI_Vars.isUDIConnected, 1, 0) To listGroups.Items.Count - 1
-            groupsF.itsGroups.Add(CType(listGroups.Items(i).Text, String))
+            groupsF.itsGroups.Add(listGroups.Items(i).Text)
         Next i
         If Not System.IO.Directory.Exists(System.IO.Directory.GetCurrentDirectory & "\\Users") Then System.IO.Directory.CreateDirectory(System.IO.Directory.GetCurrentDirectory & "\\Users")
         groupsF.Write(System.IO.Directory.GetCurrentDirectory & "\\Users\\Users.xml")
@@ -452,17 +452,17 @@ L0:
                 Exit Sub
             End If
             ' The comparison covers every row, including the one being edited and the device row.
-            If IsNameExist(CStr(e.Label)) Then
-                MessageBox.Show("'" & CStr(e.Label) & "' already exist")
+            If IsNameExist(e.Label) Then
+                MessageBox.Show("'" & e.Label & "' already exist")
                 e.CancelEdit = True
                 listGroups.Items(e.Item).BeginEdit()
                 Exit Sub
             End If
-            listGroups.Items(e.Item).Text = CType(e.Label, String)
+            listGroups.Items(e.Item).Text = e.Label
             ' The new group's file is written with whatever names the labels show at this moment,
             ' i.e. the previously selected group's names.
-            If Not SaveGroup(CStr(e.Label)) Then
-                MessageBox.Show("'" & CStr(e.Label) & "' is Illegal name")
+            If Not SaveGroup(e.Label) Then
+                MessageBox.Show("'" & e.Label & "' is Illegal name")
                 listGroups.Items(e.Item).BeginEdit()
                 Exit Sub
             End If
@@ -470,15 +470,15 @@ L0:
             Exit Sub
         End If
         If e.Label <> "" Then
-            If IsNameExist(CStr(e.Label)) Then
-                MessageBox.Show("'" & CStr(e.Label) & "' already exist")
+            If IsNameExist(e.Label) Then
+                MessageBox.Show("'" & e.Label & "' already exist")
                 e.CancelEdit = True
                 listGroups.Items(e.Item).BeginEdit()
                 Exit Sub
             End If
-            listGroups.Items(e.Item).Text = CType(e.Label, String)
-            If Not SaveGroup(CStr(e.Label)) Then
-                MessageBox.Show("'" & CStr(e.Label) & "' is Illegal name")
+            listGroups.Items(e.Item).Text = e.Label
+            If Not SaveGroup(e.Label) Then
+                MessageBox.Show("'" & e.Label & "' is Illegal name")
                 listGroups.Items(e.Item).BeginEdit()
                 Exit Sub
             End If
