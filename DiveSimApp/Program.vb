@@ -121,15 +121,15 @@ Module Program
     End Function
 
     Public Function StartProgram(ByVal udiFileName As String, ByRef programmerForm As ProgrammerForm) As String
-        'Step 0: keep the file name in a global variable 
+        'keep the file name in a global variable
         program_file = udiFileName
-        'Step1: Get UDI Serial number and check if correct
+        'Get UDI Serial number and check if correct
         UDI_Vars.SerialNumber = Read_SN_Programmer()
         wait(200)
-        'Step1': get software version loaded in UDI
+        'get software version loaded in UDI
         UDI_Vars.Software_Version_Name = Read_Software_Ver()
         wait(200)
-        'Step2: Get UDI boot loader version
+        'Get UDI boot loader version
         UDI_Vars.Boot_Version_Name = Read_Boot_Ver()
         wait(300)
 
@@ -141,7 +141,7 @@ Module Program
             ' The comparison includes the trailing spaces, so the version text must match exactly,
             ' padding and all.
             If UDI_Vars.Boot_Version_Name = "Main_Program          " Then 'If boot loader not already active, jump to it!
-                'Step4.a: Jump to Boot loader
+                'Jump to Boot loader
                 If UDI_Vars.Software_Version_Name = "PRIDEVIO-A002-17         " Then
                     MessageBox.Show("Please turn off your UDI and turn it on again in update mode:" + vbCrLf + "Hold the H button pressed and push and release immediately the Enter button")
                     End
@@ -154,10 +154,10 @@ Module Program
             End If
         End If ' End confirmation read data ok
 
-        'Step4.b: Start programming UDI (micro + DSP code)
+        'Start programming UDI (micro + DSP code)
         ProgramUDI(programmerForm)
 
-        'Step4.c activate the UDI
+        'activate the UDI
         ActivateUDI()
         ' Returns the version read from the file header, not the one read from the unit before
         ' programming.
@@ -178,10 +178,10 @@ Module Program
 
     Public Sub ProgramUDI(ByRef programmerForm As ProgrammerForm)
 
-        'Step 3: Read File with code
+        'Read File with code
         Dim Data_array() As Byte = my_fRead(program_file)
 
-        'Step 3b: split the file in Micro  and DSP code and read some major vars
+        'split the file in Micro and DSP code and read some major vars
         UDI_Vars.Software_Version_Name_fromTheFile = Text.Encoding.UTF8.GetString(Data_array, 0, 20) 'software version 
         ' Header layout is 0-19 software version, 20-21 micro page count, 22-41 DSP file name,
         ' 42-43 DSP page count; code starts at offset 44, first all micro pages, then all DSP
@@ -200,7 +200,7 @@ Module Program
         If Not IsNothing(programmerForm) Then
             programmerForm.ProgressBar_Maximum(UDI_Vars.Max_Progress_counter) ' progress bar max lenght =  micro+DSP pages
         End If
-        'Step 3c: compute CheckSum and store it in common vars
+        'compute CheckSum and store it in common vars
         Dim i As Integer = UDI_Vars.Micro_pages
         Dim LastDSPpage As Integer = UDI_Vars.DSP_pages
 
@@ -215,20 +215,20 @@ Module Program
             UDI_Vars.DSP_CheckSum_reff += Data_array(44 + (256 * UDI_Vars.Micro_pages + i))
         Next
 
-        'New Step1 : Configure timeOut to 2 s
+        'Configure timeOut to 2 s
         TimeOut2s()
 
-        'New Steps14,15,16 data
+        'DSP code
         doDSP(programmerForm, Data_array)
 
-        'New Steps 4,5,6 LM74xABC program and read UIMEM
+        'LM74xABC program and read UIMEM
         doMicro(programmerForm, Data_array)
 
-        'New Step 24.a: verify UDI response
+        'verify UDI response
         wait(1000)
         Send_Micro_SW_Ver()
 
-        'New Step 25: configure timeOut to 1 s
+        'configure timeOut to 1 s
         wait(1000)
         TimeOut1s()
 
@@ -245,25 +245,25 @@ Module Program
         Dim i, j, k, k1 As Integer
         Dim block(256) As Byte
 
-        OpenPort() 'Step4: Start programming UDI (micro + DSP code)
+        OpenPort() 'Start programming UDI (micro + DSP code)
 
         ' Every command is the byte &HFF followed by a command code.
         SendChar_FT(HeaderCmd) 'Send Reset Command
         SendChar_FT(StartOfSessionCmd)
         j = 44
 
-        For i = 1 To UDI_Vars.Micro_pages 'Step5: In a FOR loop do steps a,b,c until all pages are programmed
+        For i = 1 To UDI_Vars.Micro_pages 'Set Address, Send_Block and Send_Program for each page
             ' Pumps window messages each page so the progress bar repaints while this loop holds
             ' the UI thread.
             dEv()
 
             SendChar_FT(HeaderCmd)
-            SendChar_FT(FillPageCmd) 'Step5.a: Send Set Address
+            SendChar_FT(FillPageCmd) 'Send Set Address
             For k = 1 To 256
                 block(k - 1) = Data_array(j)
                 j = j + 1
             Next
-            SendBlock(block) 'Step5.b: Send_Block
+            SendBlock(block)
 
             SendChar_FT(HeaderCmd)
             SendChar_FT(WriteEnableCmd) 'Send_Program
@@ -273,12 +273,12 @@ Module Program
             End If
         Next
 
-        SendChar_FT(HeaderCmd) 'Step6 Send Read UI-Mem Command
+        SendChar_FT(HeaderCmd) 'Send Read UI-Mem Command
         SendChar_FT(Micro_end_update_cmd)
 
         wait(1000)
 
-        'Step6.a: Read UIMEM
+        'Read UIMEM
         SendChar_FT(HeaderCmd)
         myFT_Write_Byte(CheckSumCmd)
         Dim myANSW() As Byte = myFT_Read_Bytes(5)
@@ -302,7 +302,7 @@ Module Program
 
 
     Private Sub doDSP(ByRef programmerForm As ProgrammerForm, ByVal Data_array() As Byte)
-        'New Step14 Programming DSP
+        'Programming DSP
         Dim i, j, k, k1 As Integer
         Dim block(256) As Byte
 
@@ -327,9 +327,7 @@ Module Program
         SendChar_FT(HeaderCmd)
         SendChar_FT(StartOfSessionCmd)
 
-        'New Step16 do it in the end of the thread:
         wait(1000)
-        'End New Step16
 
         j = 44 + (256 * UDI_Vars.Micro_pages)
         ' DSP data starts after all micro pages, so this offset depends on Micro_pages read from
@@ -337,7 +335,7 @@ Module Program
         For i = 1 To UDI_Vars.DSP_pages
             dEv()
             SendChar_FT(HeaderCmd)
-            SendChar_FT(FillPageCmd) 'Step14.a: Send Set Address
+            SendChar_FT(FillPageCmd) 'Send Set Address
 
             wait(10)
 
@@ -345,11 +343,11 @@ Module Program
                 block(k - 1) = Data_array(j)
                 j = j + 1
             Next
-            SendBlock(block) 'Step14.b: Send_Block
+            SendBlock(block)
 
             wait(20)
             SendChar_FT(HeaderCmd)
-            SendChar_FT(DSP_Write_page_cmd) 'Step14.c Send_Program
+            SendChar_FT(DSP_Write_page_cmd) 'Send_Program
             wait(10)
             UDI_Vars.Progress_counter = UDI_Vars.Progress_counter + 1
             'Update UI
@@ -358,11 +356,11 @@ Module Program
             End If
         Next
 
-        SendChar_FT(HeaderCmd) 'Step15: Send Read UI-Mem Command
+        SendChar_FT(HeaderCmd) 'Send Read UI-Mem Command
         SendChar_FT(DSP_end_update_cmd)
         wait(1000)
 
-        'New Step15.a Read UIMEM
+        'Read UIMEM
         SendChar_FT(HeaderCmd)
         myFT_Write_Byte(DSP_CheckSum_cmd)
         Dim myANSW() As Byte = myFT_Read_Bytes(5)
