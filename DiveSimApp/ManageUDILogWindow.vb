@@ -86,9 +86,9 @@ Public Class ManageUDILogWindow
         Try
 
             header_log = RGBM_PRIDEVIO.ReadHeaderLog()  ' read header of UDI
-            Module1.OpenPort()
-            UDI_Vars.Log_SN_str = Module1.Read_SN()
-            Module1.ClosePort()
+            UsbPort.OpenPort()
+            UDI_Vars.Log_SN_str = UsbPort.Read_SN()
+            UsbPort.ClosePort()
 
             prev_index = 0
             Dim i As Integer = 0

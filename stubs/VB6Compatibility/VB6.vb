@@ -1,5 +1,5 @@
 ' Stand-in for the VB6 compatibility library (Microsoft.VisualBasic.Compatibility), which Mono does
-' not have: only the fixed-length string that the program's Module1 uses.
+' not have: only the fixed-length string that the program's UsbPort module uses.
 Namespace VB6
 
     ''' <summary>

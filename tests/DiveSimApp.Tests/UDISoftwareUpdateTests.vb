@@ -38,7 +38,7 @@ Public Class UDISoftwareUpdateTests
         IO.File.WriteAllText(Path.Combine(udi, "notes.udi"), "not firmware")
 
         Harness.PlugInUDI()
-        Module1.InitialPort()
+        UsbPort.InitialPort()
         Assert.Equal(udiFile, Program.FindUdiFile(True))
         Harness.PlugInUDI("serial N0100345")
         Assert.Equal(russianFile, Program.FindUdiFile(True))
@@ -54,15 +54,15 @@ Public Class UDISoftwareUpdateTests
         Dim udi As String = EnterFirmwareFolder()
         Dim udiFile As String = MakeUdiFile(udi, "PRIDEVIO-A002-09", 3, 2)
         Harness.PlugInUDI()
-        Module1.InitialPort()
-        Assert.Equal("PRIDEVIO-A002-07", Module1.Read_Software_Ver().Trim())
+        UsbPort.InitialPort()
+        Assert.Equal("PRIDEVIO-A002-07", UsbPort.Read_Software_Ver().Trim())
 
         Assert.Equal("PRIDEVIO-A002-09", Program.StartProgram(udiFile, Nothing))
-        Assert.Equal("PRIDEVIO-A002-09", Module1.Read_Software_Ver().Trim())
+        Assert.Equal("PRIDEVIO-A002-09", UsbPort.Read_Software_Ver().Trim())
 
         ' A unit that never answers the boot loader's reset fails the update instead of hanging it.
         Harness.UnplugUDI()
-        Assert.Throws(Of Module1.Exception_UdiConnectionFailed)(Sub() Program.ProgramUDI(Nothing))
+        Assert.Throws(Of UsbPort.Exception_UdiConnectionFailed)(Sub() Program.ProgramUDI(Nothing))
     End Sub
 
 End Class

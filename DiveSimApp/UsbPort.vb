@@ -4,7 +4,7 @@ Imports Microsoft.VisualBasic.Compatibility
 ''' All routines share one driver handle (lngHandle) and the module-level buffers and status fields,
 ''' so only one exchange with the device can run at a time.
 ''' </summary>
-Module Module1
+Module UsbPort
 
 
 #Region "FUNCTION RETURN VALUES:"
