@@ -16,7 +16,7 @@ Public Class EditMessagesDialog
 
     End Sub
 
-    Private Sub EditUsersDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EditMessagesDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 

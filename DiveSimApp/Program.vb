@@ -9,7 +9,7 @@ Module Program
         Threading.Thread.Sleep(t)
     End Sub
 
-    Sub dEv()
+    Sub ProcessEvents()
         Application.DoEvents()
     End Sub
 
@@ -255,7 +255,7 @@ Module Program
         For i = 1 To UDI_Vars.Micro_pages 'Set Address, Send_Block and Send_Program for each page
             ' Pumps window messages each page so the progress bar repaints while this loop holds
             ' the UI thread.
-            dEv()
+            ProcessEvents()
 
             SendChar_FT(HeaderCmd)
             SendChar_FT(FillPageCmd) 'Send Set Address
@@ -333,7 +333,7 @@ Module Program
         ' DSP data starts after all micro pages, so this offset depends on Micro_pages read from
         ' the header.
         For i = 1 To UDI_Vars.DSP_pages
-            dEv()
+            ProcessEvents()
             SendChar_FT(HeaderCmd)
             SendChar_FT(FillPageCmd) 'Send Set Address
 

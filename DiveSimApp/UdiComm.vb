@@ -61,7 +61,7 @@ Public Class UdiComm
         Dim itemCount As Integer
         Dim Data_Buff(650) As Byte
         OpenPort()
-        Dim TestData As String
+        Dim GroupText As String
         Dim Data As Byte()
         SendChar_FT(HeaderCmd)
         myFT_Write_Byte(cmd)
@@ -104,8 +104,8 @@ Public Class UdiComm
             Next
             ' Only the text bytes are decoded, as one string of fixed-length items with no
             ' separators.
-            TestData = System.Text.Encoding.UTF8.GetString(Data, 0, itemCount * length)
-            Return TestData
+            GroupText = System.Text.Encoding.UTF8.GetString(Data, 0, itemCount * length)
+            Return GroupText
         Catch ex As Exception
         End Try
 
