@@ -201,8 +201,7 @@ Module Program
             programmerForm.ProgressBar_Maximum(UDI_Vars.Max_Progress_counter) ' progress bar max lenght =  micro+DSP pages
         End If
         'compute CheckSum and store it in common vars
-        Dim i As Integer = UDI_Vars.Micro_pages
-        Dim LastDSPpage As Integer = UDI_Vars.DSP_pages
+        Dim i As Integer
 
         UDI_Vars.Micro_CheckSum_reff = 0
         ' The reference checksum is the plain sum of every code byte; with zero pages the loop

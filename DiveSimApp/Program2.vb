@@ -206,7 +206,7 @@ Module Program2
     ''' 256 bytes each. A file shorter than that throws on indexing.
     ''' </summary>
     Public Sub ProgramUDI(ByRef progressBar As ProgressBar)
-        Dim i, PageCounter As Integer                  ' indexes
+        Dim i As Integer ' index
 
         ' progress check only check ... we cannot stop the progrming from milddle
         Dim data_array As Byte()
@@ -234,9 +234,6 @@ Module Program2
             progressBar.Value = 1
             progressBar.Step = 1
         End If
-
-        i = UDI_Vars.Micro_pages
-        PageCounter = UDI_Vars.DSP_pages
 
         ' The reference checksum is the plain sum of every byte of each image. It is compared with
         ' the value the unit reports.

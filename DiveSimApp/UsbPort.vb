@@ -705,8 +705,6 @@ Module UsbPort
         Dim MyFtArray(Len) As Byte
 
         ftStatus = FT_Read_Bytes(lngHandle, MyFtArray, Len, lngBytesReturned)
-        If ftStatus = FT_OK And lngBytesReturned = 1 Then
-        End If
 
         Return MyFtArray
 
