@@ -26,7 +26,6 @@ Public Class ManageUDILogWindow
         Cursor = Cursors.WaitCursor
         ' A count of 1 means only the select-all row is present.
         If listLogs.Items.Count > 1 Then
-            Dim str As String
             Dim dive_index As Integer
             Dim dive_pages As Integer
             Dim src As String
@@ -49,7 +48,6 @@ Public Class ManageUDILogWindow
 
                         RGBM_PRIDEVIO.ReadLastDive_Val(dive_pages, dive_index)    ' read the log from UDI
 
-                        str = (listLogs.Items(idx).Text).Replace(IO.Directory.GetCurrentDirectory + "\temp", "")
                         dest_directory = PRIDEVIO_Database.dbPath + "\\" + UDI_Vars.Log_SN_str
 
                         'create the folder for the current dive

@@ -141,7 +141,6 @@ Public Class itsDiveSimMainWindow
 
     'Click the button of "Manage your UDI", activate the window of manage udi log, handle when the mouse clicks.
     Private Sub btnManageUDI_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnManageUDI.Click
-        Dim call_send As Boolean
         Dim udiOrBoat As String
 
         udiOrBoat = lblUdiSn.Text
@@ -167,18 +166,10 @@ Public Class itsDiveSimMainWindow
             TestConnection()
             If UDI_Vars.isUDIConnected = False Then
                 Dim noticeUDINotConnected As UDIConnectedNotice = New UDIConnectedNotice
-                Dim insertUDINow As Integer
-
                 ' The notice runs a modal message loop, so the 3000 ms connection timer keeps
                 ' ticking behind it; if the unit is plugged in meanwhile, isUDIConnected can turn
                 ' True and the check below then opens the log screen.
-                insertUDINow = noticeUDINotConnected.ShowDialog()
-
-                If insertUDINow = DialogResult.Cancel Then
-                    call_send = False
-                Else
-                    call_send = True
-                End If
+                noticeUDINotConnected.ShowDialog()
 
             End If
 
