@@ -630,8 +630,8 @@ Public Class DiveSimulatorWindow
 
         'Fatal Error check
         If UDI_Vars.Fatal_Error_State = False And UDI_Vars.Mem_Fatal_Error(UDI_Vars.Log_Dive_Pointer) = 1 And UDI_Vars.Fatal_Error_LogIndex = Short.MaxValue Then
-            ' Short.MaxValue means no error index is recorded yet. The first pointer at which the log shows
-            ' a fatal error is kept, so the error shows at that point and every later one and
+            ' Short.MaxValue means no error index is recorded yet. The first pointer at which the log
+            ' shows a fatal error is kept, so the error shows at that point and every later one and
             ' clears when the cursor moves back before it.
             UDI_Vars.Fatal_Error_LogIndex = UDI_Vars.Log_Dive_Pointer
         End If
